@@ -1,0 +1,42 @@
+Imports System.Reflection
+Imports System.Runtime.InteropServices
+
+Module modGeneral
+
+	<DllImport("coredll.dll", EntryPoint:="SetLocalTime")> _
+	Private Function SetLocalTime(ByRef time As SYSTEMTIME) As Boolean
+	End Function
+
+	Public Function GetAppProductName() As String
+		Return Assembly.GetExecutingAssembly().FullName.Split(","c)(0)
+	End Function
+	Public Function GetAppVersion() As String
+		Return Assembly.GetExecutingAssembly().FullName.Split(","c)(1).Replace("Version=", "").Trim
+	End Function
+
+	' Set mouse cursor on screen to waiting
+	Public Sub SetCursorWait()
+		System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
+	End Sub
+
+	' Set mouse cursor on screen to normal
+	Public Sub SetCursorNormal()
+		System.Windows.Forms.Cursor.Current = Cursors.Default
+	End Sub
+
+	''' <summary>
+	''' Eight 16-bit fields in the Win32 SYSTEMTIME order. SetLocalTime reads them by position, so
+	''' the order must not change.
+	''' </summary>
+	Private Structure SYSTEMTIME
+		Public year As Short
+		Public month As Short
+		Public dayOfWeek As Short
+		Public day As Short
+		Public hour As Short
+		Public minute As Short
+		Public second As Short
+		Public milliseconds As Short
+	End Structure
+
+End Module

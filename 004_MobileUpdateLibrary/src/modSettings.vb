@@ -1,0 +1,4 @@
+Friend Module modSettings
+    Friend g_strUserAgent As String = "Valtatia Mobile Update Platform"
+
+End Module
