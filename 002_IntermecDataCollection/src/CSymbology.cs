@@ -195,7 +195,28 @@ namespace Intermec.DataCollection
 			}
 		}
 
-		protected static void CheckSymbologySetOrGet( int hResult )
+		/// <summary>
+		/// Result codes of the itcscan configuration calls.
+		/// </summary>
+		internal enum ITCSCAN_ERROR
+		{
+			MAXCHARSFOREXTSYMBOLOGY = -10,
+			MAXMINCHECKREQUIREMENT = -12,
+			INVALIDVALUE = -14,
+			COMPLIMITATION = -20,
+			FAILORNONSUPPORT = -22,
+			NOCONFIGFILE = -24,
+			INVALIDSETTINGFILE = -26
+		}
+
+		internal static class BARCODE_ERROR
+		{
+			public const int ERROR_SYMBOLOGY_SET_IDENTIFIER_ERROR = (int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY;
+			public const int ERROR_SYMBOLOGY_LENGTH_OUTSIDE_RANGE = (int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT;
+			public const int ERROR_SYMBOLOGY_INVALID_SYMBOLOGY_ID = (int)ITCSCAN_ERROR.COMPLIMITATION;
+		}
+
+		protected static int CheckSymbologySetOrGet( int hResult )
 		{
 			if (ThrowSymbologyExceptions == true)
 			{
@@ -239,6 +260,7 @@ namespace Intermec.DataCollection
 					throw (new SymbologyException(hResult, errorMessage));
 				}
 			}
+			return hResult;
 		}
 
 		#region Read/Set values from/to the itcscan

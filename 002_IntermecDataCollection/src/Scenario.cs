@@ -23,6 +23,16 @@ public class scenario
 		Error = 0x00,
 		Success = 0x01
 	}
+	/// <summary>
+	/// Function identifiers of the scenario commands (AddCommand*).
+	/// </summary>
+	internal enum ItcFunctionId
+	{
+		ModeSelect = 0x01, BarcodeIDSelect, BarcodeLength, BarcodeMask, BarcodeWidth, BarcodeHeight,
+		BarcodeHOffset, BarcodeVOffset, AreaWidth, AreaHeight, AutomaticPitchCorrection, FocusCheck,
+		ImageRatioCheck, ProjectiveMapping, OutputFormat, OutputCompression, OutputQuality,
+		EnhanceContrast, Sharpening, Filtering
+	}
         public int Index;
 
 		#region API external methods

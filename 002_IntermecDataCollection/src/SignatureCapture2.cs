@@ -478,6 +478,33 @@ namespace Intermec.DataCollection
     #region Classes
 
     /// <summary>
+    /// Result codes, messages and command bytes of the imager's signature capture.
+    /// </summary>
+    internal static class SignatureCapture
+    {
+        internal const int ITCIMAGER_INSTANCE_ALREADY_RUNNING = -4;
+        internal const int IMAGER_DISABLED_BY_POLICY = -5;
+        internal const int ITCIMAGER_OPEN_ERROR = -6;
+        internal const int IMAGER_CONTROL_OPEN_ERROR = -7;
+        internal const int IMAGER_OUT_OF_MEMORY = -8;
+        internal const int IMAGE_BUFFER_INIT_ERROR = -9;
+        internal const int IMAGER_THREAD_INIT_ERROR = -10;
+        internal const int IMAGE_INVALID_INPUT = -11;
+
+        internal enum MessageCodeType { SIGCAP_EVENT_TOGGLE = 1, SIGCAP_EVENT_DIRECTION = 2 }
+
+        internal enum CallTypes { SC_GROUP_PARAMETERS = 1 }
+
+        internal enum ParameterGroupTypes { SC_LIGHT_PARAMETERS = 1 }
+
+        internal enum Symbol_Decoder_Return_Movement_Types
+        {
+            SC_MOVEUP = 0x01, SC_MOVEDOWN = 0x02, SC_MOVELEFT = 0x04,
+            SC_MOVERIGHT = 0x08, SC_MOVEFORWARD = 0x10, SC_MOVEBACKWARD = 0x20
+        }
+    }
+
+    /// <summary>
     /// This class encapsulates the Data and status of the
     /// captured object event
     /// </summary>
