@@ -39,7 +39,7 @@ Module modMain
         frm.SetProgress("Initializing...", 0, 2)
         Try
             ' The installer's own folder is the base for install.xml and every CAB file name.
-            m_strInstallerPath = Path.GetDirectoryName(Assembly.GetExecutingAssembly().GetName().CodeBase)
+            m_strInstallerPath = Path.GetDirectoryName(New Uri(Assembly.GetExecutingAssembly().GetName().CodeBase).LocalPath)
         Catch
             ' The progress form is topmost, so it is closed before each error message box.
             frm.Close()
