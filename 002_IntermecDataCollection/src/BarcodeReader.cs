@@ -222,6 +222,7 @@ namespace Intermec.DataCollection
         public BarcodeReader()
         {
             FormsCtrl = new Control();
+            FormsCtrl.CreateControl();
             DeviceName = DEFAULT_SCANNERS;
             ADCInit();
         }
@@ -229,6 +230,7 @@ namespace Intermec.DataCollection
         public BarcodeReader(uint BufSize)
         {
             FormsCtrl = new Control();
+            FormsCtrl.CreateControl();
             DeviceName = DEFAULT_SCANNERS;
             BCDataBufferSize = BufSize;
             ADCInit();
@@ -237,6 +239,7 @@ namespace Intermec.DataCollection
         public BarcodeReader(string DeviceName)
         {
             FormsCtrl = new Control();
+            FormsCtrl.CreateControl();
             if (DeviceName == null)
             {
                 hr.hResult = -1051852800;
@@ -267,6 +270,7 @@ namespace Intermec.DataCollection
         public BarcodeReader(string DeviceName, uint BufSize)
         {
             FormsCtrl = new Control();
+            FormsCtrl.CreateControl();
             if (DeviceName == null)
             {
                 hr.hResult = -1051852800;

@@ -555,7 +555,7 @@ namespace Intermec.DataCollection
                 {
                     CSymbology.CheckSymbologyScannerName( _scannerPort );
                     Int32 UPCAXmitEan13 = Convert.ToInt32( value );
-                    CSymbology.SetConfigItem( "UPCEan.UPCAXmitAsEan13=", UPCAXmitEan13.ToString(), _scannerPort );
+                    CSymbology.SetConfigItem( "UPCEAN.UPCAXmitAsEan13=", UPCAXmitEan13.ToString(), _scannerPort );
                 }
             }
 
@@ -1373,7 +1373,7 @@ namespace Intermec.DataCollection
                 {
                     CSymbology.CheckSymbologyScannerName( _scannerPort );
                     Int32 UPCAXmitEan13 = Convert.ToInt32( value );
-                    CSymbology.SetConfigItem( "UPCEan.UPCAXmitAsEan13=", UPCAXmitEan13.ToString(), _scannerPort );
+                    CSymbology.SetConfigItem( "UPCEAN.UPCAXmitAsEan13=", UPCAXmitEan13.ToString(), _scannerPort );
                 }
             }
 

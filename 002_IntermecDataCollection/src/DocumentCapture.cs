@@ -185,6 +185,7 @@ namespace Intermec.DataCollection {
 		public DocumentCapture() {
 
 			FormsCtrl = new Control();
+			FormsCtrl.CreateControl();
 			CalledDispose = false;
 			if (numberOfInstance > 0){
                // Allowed only one document capture client
@@ -532,7 +533,7 @@ namespace Intermec.DataCollection {
                                 byte[] iscpErrByte = new byte[nBytesInEventMessage];
                                 for (int i = 0; i < nBytesInEventMessage; i++)
                                 {
-                                    iscpErrByte[i] = pEventMessage[3 - i];
+                                    iscpErrByte[i] = pEventMessage[nBytesInEventMessage - 1 - i];
                                 }
                                 errorMessage2 = BitConverter.ToString(iscpErrByte).Replace("-", String.Empty); 
                             }

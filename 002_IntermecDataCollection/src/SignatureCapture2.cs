@@ -104,6 +104,7 @@ namespace Intermec.DataCollection
         public SignatureCapture2()
         {
             this.FormsCtrl = new System.Windows.Forms.Control();
+            this.FormsCtrl.CreateControl();
             int lResult = 0;
             int lHandle = 0;
             this._InstanceHandle = 0;
