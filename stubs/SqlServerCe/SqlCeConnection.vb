@@ -1,0 +1,55 @@
+' Stand-in for SQL Server Compact's SqlCeConnection, which does not run here: the .sdf file named
+' by "Data Source" is opened as a SQLite database through Mono.Data.Sqlite (created when missing).
+Imports System.IO
+
+Public Class SqlCeConnection
+    Implements IDisposable
+
+    Friend ReadOnly m_conSqlite As New SqliteConnection()
+    Private m_strConnectionString As String = ""
+
+    Public Sub New()
+    End Sub
+
+    Public Sub New(ByVal strConnectionString As String)
+        ConnectionString = strConnectionString
+    End Sub
+
+    ''' <summary>
+    ''' Only "Data Source" is read, with or without spaces around the "=". Each commit is written
+    ''' without waiting for the disk (synchronous off), so imports of thousands of rows stay quick.
+    ''' </summary>
+    Public Property ConnectionString() As String
+        Get
+            Return m_strConnectionString
+        End Get
+        Set(ByVal value As String)
+            Dim csbGiven As New DbConnectionStringBuilder()
+            csbGiven.ConnectionString = value
+            Dim csbSqlite As New SqliteConnectionStringBuilder()
+            csbSqlite.DataSource = CStr(csbGiven("Data Source")).Replace("\"c, Path.DirectorySeparatorChar)
+            csbSqlite.SyncMode = SynchronizationModes.Off
+            m_conSqlite.ConnectionString = csbSqlite.ConnectionString
+            m_strConnectionString = value
+        End Set
+    End Property
+
+    Public ReadOnly Property State() As ConnectionState
+        Get
+            Return m_conSqlite.State
+        End Get
+    End Property
+
+    Public Sub Open()
+        SqliteDo(AddressOf m_conSqlite.Open)
+    End Sub
+
+    Public Sub Close()
+        m_conSqlite.Close()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_conSqlite.Dispose()
+    End Sub
+
+End Class
