@@ -1,0 +1,183 @@
+using System;
+using System.Drawing;
+using System.Drawing.Imaging;
+using System.IO;
+using System.Linq;
+using System.Threading;
+using System.Windows.Forms;
+using Xunit;
+
+namespace Intermec.DataCollection.Tests
+{
+    // Imager, image conditioning, capability probe, signature and document capture through the
+    // device stand-in (stubs/device): pictures are the bytes of ITC_IMAGER_IMAGE, device paths
+    // map into ITC_DEVICE_ROOT, trigger pulls are the lines of ITC_IMAGER_TRIGGER.
+    public class ImagerTests : IDisposable
+    {
+        readonly string root = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName());
+        readonly byte[] image;
+
+        public ImagerTests()
+        {
+            string path = Path.Combine(root, "device.png");
+            Directory.CreateDirectory(root);
+            using (Bitmap bitmap = new Bitmap(40, 30))
+            {
+                bitmap.Save(path, ImageFormat.Png);
+            }
+            image = File.ReadAllBytes(path);
+            Environment.SetEnvironmentVariable("ITC_IMAGER_IMAGE", path);
+            Environment.SetEnvironmentVariable("ITC_DEVICE_ROOT", root);
+            Environment.SetEnvironmentVariable("ITC_IMAGER_TRIGGER", null);
+        }
+
+        public void Dispose()
+        {
+            Directory.Delete(root, true);
+        }
+
+        void Trigger(string line)
+        {
+            string path = Path.Combine(root, "trigger");
+            File.WriteAllText(path, line + "\n");
+            Environment.SetEnvironmentVariable("ITC_IMAGER_TRIGGER", path);
+        }
+
+        // The events reach the thread that made the object through its message queue.
+        static void PumpUntil(Func<bool> done)
+        {
+            DateTime until = DateTime.Now.AddSeconds(10);
+            while (!done() && DateTime.Now < until)
+            {
+                Application.DoEvents();
+                Thread.Sleep(10);
+            }
+        }
+
+        // Imager.Dispose() (not IDisposable's) lets the next Imager open.
+        static void WithImager(Action<Imager> job)
+        {
+            Imager imager = new Imager();
+            try
+            {
+                job(imager);
+            }
+            finally
+            {
+                imager.Dispose();
+            }
+        }
+
+        [Fact]
+        public void SnapShot_WritesThePictureAtTheDevicePath()
+        {
+            WithImager(imager => imager.SnapShot(@"\pictures\snap.bmp"));
+            Assert.Equal(image, File.ReadAllBytes(Path.Combine(root, "pictures", "snap.bmp")));
+        }
+
+        [Fact]
+        public void VideoRunning_ShowsAPreviewFrameInThePicture()
+        {
+            using (Form form = new Form())
+            {
+                WithImager(imager =>
+                {
+                    form.Controls.Add(imager);
+                    form.Show();
+                    imager.VideoRunning = true;
+                    PumpUntil(() => imager.Image != null);
+                    Assert.NotNull(imager.Image);
+                    Assert.Equal(new Size(40, 30), imager.Image.Size);
+                });
+            }
+        }
+
+        [Fact]
+        public void GetRawImage_ReturnsThePictureBytes()
+        {
+            byte[] buffer = new byte[65536];
+            int size = 0;
+            WithImager(imager => size = imager.GetRawImage(buffer, Imager.PictureResolutionSize.Full));
+            Assert.Equal(image, buffer.Take(size).ToArray());
+        }
+
+        [Fact]
+        public void Settings_ReadBack_AndARefusedValueRaisesImagerException()
+        {
+            WithImager(imager =>
+            {
+                imager.LightMode = Imager.ImagerLightModeType.AperturePriority;
+                imager.AimerFlashing = Imager.AimerFlashingMode.Auto;
+                imager.IlluminationAimerStatus = Imager.IlluminationAimerActivationType.IlluminationOnly;
+                imager.Preset = Imager.PresetMode.ReflectiveSurface_1D_2D;
+                Assert.Equal(Imager.ImagerLightModeType.AperturePriority, imager.LightMode);
+                Assert.Equal(Imager.AimerFlashingMode.Auto, imager.AimerFlashing);
+                Assert.Equal(Imager.IlluminationAimerActivationType.IlluminationOnly, imager.IlluminationAimerStatus);
+                Assert.Equal(Imager.PresetMode.ReflectiveSurface_1D_2D, imager.Preset);
+                Assert.Throws<ImagerException>(() => imager.IllumFlashing = (Imager.IllumFlashingMode)2);
+            });
+        }
+
+        [Fact]
+        public void ImageConditioning_SettingsRoundTripInTheirOwnBlock()
+        {
+            WithImager(imager =>
+            {
+                imager.ImageConditioning.NoiseReduction = 5;
+                imager.ImageConditioning.Brightness = -20;
+                imager.SnapShotConditioning.OutputCompression = ImageConditioning.OutputCompressionValue.Jpeg;
+                Assert.Equal(ImageConditioning.ContrastEnhancementValue.Photo, imager.ImageConditioning.ContrastEnhancement);
+                Assert.Equal(5, imager.ImageConditioning.NoiseReduction);
+                Assert.Equal(-20, imager.ImageConditioning.Brightness);
+                Assert.Equal(ImageConditioning.OutputCompressionValue.Jpeg, imager.SnapShotConditioning.OutputCompression);
+                Assert.Equal(0, imager.SnapShotConditioning.NoiseReduction);
+            });
+        }
+
+        [Fact]
+        public void ImageSupportInfo_ReportsTheImagersCapabilities()
+        {
+            ImageSupportInfo info = new ImageSupportInfo();
+            Assert.True(info.SupportImage);
+            Assert.True(info.SupportSigCap);
+            Assert.True(info.SupportDocCap);
+            Assert.Equal(1.1, info.ImageConditioningVersion, 6);
+        }
+
+        [Fact]
+        public void SignatureCapture2_RaisesCaptureWithTheWrittenFile()
+        {
+            CaptureEventArgs captured = null;
+            using (SignatureCapture2 capture = new SignatureCapture2())
+            {
+                capture.Capture += (sender, e) => captured = e;
+                capture.Scenario2.Mode = scenario.ModeType.Regular;
+                capture.Scenario2.Apply();
+                Trigger("2");
+                PumpUntil(() => captured != null);
+            }
+            Assert.NotNull(captured);
+            Assert.Equal(2, captured.Scenario);
+            Assert.Equal(Path.Combine(root, "SigCap.jpg"), captured.Filename);
+            Assert.Equal(image, File.ReadAllBytes(captured.Filename));
+        }
+
+        [Fact]
+        public void DocumentCapture_RaisesCaptureWithThePath_AndRefusesASecondInstance()
+        {
+            DocumentCaptureEventArgs captured = null;
+            using (DocumentCapture capture = new DocumentCapture())
+            {
+                capture.Capture += (sender, e) => captured = e;
+                capture.CapturedDocumentLocation = @"\docs";
+                capture.FileNameTemplate = "page";
+                Assert.Throws<Exception>(() => new DocumentCapture());
+                Trigger("");
+                PumpUntil(() => captured != null);
+            }
+            Assert.NotNull(captured);
+            Assert.Equal(Path.Combine(root, "docs", "page0.jpg"), captured.DocCapFile);
+            Assert.Equal(image, File.ReadAllBytes(captured.DocCapFile));
+        }
+    }
+}
