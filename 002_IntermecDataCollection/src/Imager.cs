@@ -515,7 +515,6 @@ namespace Intermec.DataCollection
 			ImageOpenSuccess = false;
             ImageConditioning = null;
             SnapShotConditioning = null;
-            numberOfInstance--;
             System.Threading.Thread.Sleep(600);
 			GC.SuppressFinalize(this);  
 		}
@@ -545,6 +544,8 @@ namespace Intermec.DataCollection
 
 
                     _InstanceHandle = 0;
+                    ImageOpenSuccess = false;
+                    numberOfInstance--;
                 }
 			}
 

@@ -54,41 +54,31 @@ namespace Intermec.DataCollection.Tests
             }
         }
 
-        // Imager.Dispose() (not IDisposable's) lets the next Imager open.
-        static void WithImager(Action<Imager> job)
-        {
-            Imager imager = new Imager();
-            try
-            {
-                job(imager);
-            }
-            finally
-            {
-                imager.Dispose();
-            }
-        }
-
         [Fact]
         public void SnapShot_WritesThePictureAtTheDevicePath()
         {
-            WithImager(imager => imager.SnapShot(@"\pictures\snap.bmp"));
+            using (Imager imager = new Imager())
+            {
+                imager.SnapShot(@"\pictures\snap.bmp");
+            }
             Assert.Equal(image, File.ReadAllBytes(Path.Combine(root, "pictures", "snap.bmp")));
         }
 
         [Fact]
-        public void VideoRunning_ShowsAPreviewFrameInThePicture()
+        public void VideoRunning_ShowsAPreviewFrameInThePicture_EachTimeAFormShowsIt()
         {
-            using (Form form = new Form())
+            for (int i = 0; i < 2; i++)
             {
-                WithImager(imager =>
+                using (Form form = new Form())
                 {
+                    Imager imager = new Imager();
                     form.Controls.Add(imager);
                     form.Show();
                     imager.VideoRunning = true;
                     PumpUntil(() => imager.Image != null);
                     Assert.NotNull(imager.Image);
                     Assert.Equal(new Size(40, 30), imager.Image.Size);
-                });
+                }
             }
         }
 
@@ -96,15 +86,18 @@ namespace Intermec.DataCollection.Tests
         public void GetRawImage_ReturnsThePictureBytes()
         {
             byte[] buffer = new byte[65536];
-            int size = 0;
-            WithImager(imager => size = imager.GetRawImage(buffer, Imager.PictureResolutionSize.Full));
+            int size;
+            using (Imager imager = new Imager())
+            {
+                size = imager.GetRawImage(buffer, Imager.PictureResolutionSize.Full);
+            }
             Assert.Equal(image, buffer.Take(size).ToArray());
         }
 
         [Fact]
         public void Settings_ReadBack_AndARefusedValueRaisesImagerException()
         {
-            WithImager(imager =>
+            using (Imager imager = new Imager())
             {
                 imager.LightMode = Imager.ImagerLightModeType.AperturePriority;
                 imager.AimerFlashing = Imager.AimerFlashingMode.Auto;
@@ -115,13 +108,13 @@ namespace Intermec.DataCollection.Tests
                 Assert.Equal(Imager.IlluminationAimerActivationType.IlluminationOnly, imager.IlluminationAimerStatus);
                 Assert.Equal(Imager.PresetMode.ReflectiveSurface_1D_2D, imager.Preset);
                 Assert.Throws<ImagerException>(() => imager.IllumFlashing = (Imager.IllumFlashingMode)2);
-            });
+            }
         }
 
         [Fact]
         public void ImageConditioning_SettingsRoundTripInTheirOwnBlock()
         {
-            WithImager(imager =>
+            using (Imager imager = new Imager())
             {
                 imager.ImageConditioning.NoiseReduction = 5;
                 imager.ImageConditioning.Brightness = -20;
@@ -131,7 +124,7 @@ namespace Intermec.DataCollection.Tests
                 Assert.Equal(-20, imager.ImageConditioning.Brightness);
                 Assert.Equal(ImageConditioning.OutputCompressionValue.Jpeg, imager.SnapShotConditioning.OutputCompression);
                 Assert.Equal(0, imager.SnapShotConditioning.NoiseReduction);
-            });
+            }
         }
 
         [Fact]
