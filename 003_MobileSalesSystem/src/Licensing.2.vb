@@ -239,7 +239,7 @@ Partial Public Class Licensing
     ''' </summary>
     ''' <param name="liLicense">Input License Object</param>
     ''' <remarks></remarks>
-    Private Shared Sub ValidateLicense(ByVal liLicense As LicenseInfo, Optional ByVal blnEnableSave As Boolean = False) 'Set save to nothing as default for better security
+    Private Shared Sub ValidateLicense(ByRef liLicense As LicenseInfo, Optional ByVal blnEnableSave As Boolean = False) 'Set save to nothing as default for better security
         Select Case liLicense.Type
             Case LicenseTypeValue.Trial
                 If liLicense.Expiry <= Now Then

@@ -44,6 +44,18 @@ Partial Public Class Licensing
             ValidateLicense(Me)
         End Sub
         ''' <summary>
+        ''' Read back a LicenseInfo object from the byte array written by Serialize. Throws on
+        ''' Nothing or short data.
+        ''' </summary>
+        Public Sub New(ByVal abytData() As Byte)
+            Dim intPointer As Integer
+            Me.Type = CType(abytData(intPointer), LicenseTypeValue) : intPointer += 1
+            Me.Expiry = New DateTime(BitConverter.ToInt64(abytData, intPointer)) : intPointer += 8
+            Me.SoftwareName = ReadPacketString(abytData, intPointer)
+            Me.DeviceSerial = ReadPacketString(abytData, intPointer)
+            Me.LicensedCompany = ReadPacketString(abytData, intPointer)
+        End Sub
+        ''' <summary>
         ''' Export a LicenseInfo object to a byte array. The object is compacted, designed for
         ''' minimum storage space usage.
         ''' </summary>
@@ -108,6 +120,16 @@ Partial Public Class Licensing
             Me.SoftwareName = SoftwareName
             Me.DeviceSerial = DeviceSerial
         End Sub
+        ''' <summary>
+        ''' Read back a LicenseRequest object from the byte array written by Serialize. Throws on
+        ''' Nothing or short data.
+        ''' </summary>
+        Public Sub New(ByVal abytData() As Byte)
+            Dim intPointer As Integer
+            Me.CurrentDateTime = New DateTime(BitConverter.ToInt64(abytData, intPointer)) : intPointer += 8
+            Me.SoftwareName = ReadPacketString(abytData, intPointer)
+            Me.DeviceSerial = ReadPacketString(abytData, intPointer)
+        End Sub
         Public Function Serialize() As Byte()
             Dim bytSoftware As Byte() = New Byte() {}
             Dim bytDevice As Byte() = New Byte() {}
@@ -141,6 +163,16 @@ Partial Public Class Licensing
             Return bytData
         End Function
     End Structure
+
+    ''' <summary>
+    ''' Read one length-prefixed ASCII string of a serialized packet and move the pointer past it
+    ''' </summary>
+    Private Shared Function ReadPacketString(ByVal abytData() As Byte, ByRef intPointer As Integer) As String
+        Dim intLength As Integer = abytData(intPointer)
+        Dim strValue As String = System.Text.Encoding.ASCII.GetString(abytData, intPointer + 1, intLength)
+        intPointer += 1 + intLength
+        Return strValue
+    End Function
 
 #End Region
 

@@ -27,7 +27,7 @@ Module modFilesPaths
 		CheckAndCreateDirectory(g_strApplicationDataDirectory)
 		CheckAndCreateDirectory(Path.Combine(g_strApplicationDataDirectory, g_strCSVExportPath))
 		' The data folder is created before the CSV export folder inside it.
-		CheckAndCreateDirectory(Path.Combine(GetAppStartupPath(), g_strApplicationBackupPath))
+		CheckAndCreateDirectory(GetAppBackupPath())
 	End Sub
 
 

@@ -14,6 +14,22 @@ Module modGeneral
 		Return Assembly.GetExecutingAssembly().FullName.Split(","c)(1).Replace("Version=", "").Trim
 	End Function
 
+	' Set the device clock from a UTC time (a local time stays as it is)
+	Public Sub SetSystemTimeUTC(ByVal dUtcTime As DateTime)
+		Dim dLocalTime As DateTime = dUtcTime.ToLocalTime()
+		Dim stTime As SYSTEMTIME
+
+		stTime.year = CShort(dLocalTime.Year)
+		stTime.month = CShort(dLocalTime.Month)
+		stTime.dayOfWeek = CShort(dLocalTime.DayOfWeek)
+		stTime.day = CShort(dLocalTime.Day)
+		stTime.hour = CShort(dLocalTime.Hour)
+		stTime.minute = CShort(dLocalTime.Minute)
+		stTime.second = CShort(dLocalTime.Second)
+		stTime.milliseconds = CShort(dLocalTime.Millisecond)
+		SetLocalTime(stTime)
+	End Sub
+
 	' Set mouse cursor on screen to waiting
 	Public Sub SetCursorWait()
 		System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
