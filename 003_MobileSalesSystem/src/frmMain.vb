@@ -8,6 +8,7 @@ Public Class frmMain
 
     Private m_blnSoftwareUpdateAvailable As Boolean
     Private m_blnCustomerProductUpdateAvailable As Boolean
+    Private m_blnExiting As Boolean
 
     Private Delegate Sub InvokeSetUploadUpdateTimerInterval(ByVal intInterval As Integer)
     Private Delegate Sub InvokeSetStatus(ByVal strText As String)
@@ -275,6 +276,9 @@ Public Class frmMain
             m_tUploadUpdateThread = Nothing
         End If
 
+        ' Application.Exit raises Closing, which calls here again: end the application only once.
+        If m_blnExiting Then Exit Sub
+        m_blnExiting = True
         Application.Exit()
     End Sub
 
