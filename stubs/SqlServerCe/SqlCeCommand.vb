@@ -9,18 +9,19 @@ Public Class SqlCeCommand
     Private ReadOnly m_cmdSqlite As New SqliteCommand()
     Private ReadOnly m_colParameters As New SqlCeParameterCollection(m_cmdSqlite.Parameters)
 
-    Public Property CommandText() As String
+    Private ReadOnly m_strCommandText As String
+
     Public Property Connection() As SqlCeConnection
 
     Public Sub New()
     End Sub
 
     Public Sub New(ByVal strCommandText As String)
-        CommandText = strCommandText
+        m_strCommandText = strCommandText
     End Sub
 
     Public Sub New(ByVal strCommandText As String, ByVal conConnection As SqlCeConnection)
-        CommandText = strCommandText
+        m_strCommandText = strCommandText
         Connection = conConnection
     End Sub
 
@@ -38,10 +39,6 @@ Public Class SqlCeCommand
         Return SqliteCall(AddressOf Prepared().ExecuteScalar)
     End Function
 
-    Public Function ExecuteReader() As DbDataReader
-        Return SqliteCall(Of DbDataReader)(AddressOf Prepared().ExecuteReader)
-    End Function
-
     ''' <summary>
     ''' The result set works on the table named after FROM, over this command's connection; the
     ''' command itself may be disposed as soon as this returns.
@@ -54,11 +51,17 @@ Public Class SqlCeCommand
         m_cmdSqlite.Dispose()
     End Sub
 
+    Friend ReadOnly Property CommandText() As String
+        Get
+            Return m_strCommandText
+        End Get
+    End Property
+
     ''' <summary>
     ''' The SQLite command with this command's text (rewritten), connection and parameters.
     ''' </summary>
     Friend Function Prepared() As SqliteCommand
-        m_cmdSqlite.CommandText = SqlForSqlite(CommandText)
+        m_cmdSqlite.CommandText = SqlForSqlite(m_strCommandText)
         m_cmdSqlite.Connection = If(Connection Is Nothing, Nothing, Connection.m_conSqlite)
         Return m_cmdSqlite
     End Function

@@ -6,39 +6,19 @@ Public Class SqlCeConnection
     Implements IDisposable
 
     Friend ReadOnly m_conSqlite As New SqliteConnection()
-    Private m_strConnectionString As String = ""
-
-    Public Sub New()
-    End Sub
-
-    Public Sub New(ByVal strConnectionString As String)
-        ConnectionString = strConnectionString
-    End Sub
 
     ''' <summary>
     ''' Only "Data Source" is read, with or without spaces around the "=". Each commit is written
     ''' without waiting for the disk (synchronous off), so imports of thousands of rows stay quick.
     ''' </summary>
-    Public Property ConnectionString() As String
-        Get
-            Return m_strConnectionString
-        End Get
-        Set(ByVal value As String)
-            Dim csbGiven As New DbConnectionStringBuilder()
-            csbGiven.ConnectionString = value
-            Dim csbSqlite As New SqliteConnectionStringBuilder()
-            csbSqlite.DataSource = CStr(csbGiven("Data Source")).Replace("\"c, Path.DirectorySeparatorChar)
-            csbSqlite.SyncMode = SynchronizationModes.Off
-            m_conSqlite.ConnectionString = csbSqlite.ConnectionString
-            m_strConnectionString = value
-        End Set
-    End Property
-
-    Public ReadOnly Property State() As ConnectionState
-        Get
-            Return m_conSqlite.State
-        End Get
-    End Property
+    Public Sub New(ByVal strConnectionString As String)
+        Dim csbGiven As New DbConnectionStringBuilder()
+        csbGiven.ConnectionString = strConnectionString
+        Dim csbSqlite As New SqliteConnectionStringBuilder()
+        csbSqlite.DataSource = CStr(csbGiven("Data Source")).Replace("\"c, Path.DirectorySeparatorChar)
+        csbSqlite.SyncMode = SynchronizationModes.Off
+        m_conSqlite.ConnectionString = csbSqlite.ConnectionString
+    End Sub
 
     Public Sub Open()
         SqliteDo(AddressOf m_conSqlite.Open)

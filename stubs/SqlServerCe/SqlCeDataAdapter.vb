@@ -10,11 +10,6 @@ Public Class SqlCeDataAdapter
         m_cmdSelect = cmdSelect
     End Sub
 
-    ''' <summary>All rows, into the table "Table".</summary>
-    Public Function Fill(ByVal dsData As DataSet) As Integer
-        Return Fill(dsData, 0, 0, "Table")
-    End Function
-
     ''' <summary>
     ''' Skips intStartRecord rows and takes at most intMaxRecords (0 takes all).
     ''' </summary>
