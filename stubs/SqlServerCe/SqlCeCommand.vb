@@ -69,18 +69,23 @@ Public Class SqlCeCommand
     ' A string literal, or a "+" with a string literal on one side of it.
     Private Shared ReadOnly s_rxConcatenation As New Regex("('(?:[^']|'')*')|\s*\+\s*(?=')|(?<=')\s*\+\s*")
     Private Shared ReadOnly s_rxIdentityKey As New Regex("\bint\s+IDENTITY\s*\(\s*\d+\s*,\s*\d+\s*\)\s*(NOT\s+NULL\s+)?PRIMARY\s+KEY", RegexOptions.IgnoreCase)
+    Private Shared ReadOnly s_rxTextColumn As New Regex("\bnvarchar\s*\(\s*\d+\s*\)", RegexOptions.IgnoreCase)
     Private Shared ReadOnly s_rxLastIdentity As New Regex("@@IDENTITY\b", RegexOptions.IgnoreCase)
     Private Shared ReadOnly s_rxTablesView As New Regex("\bINFORMATION_SCHEMA\.TABLES\b", RegexOptions.IgnoreCase)
 
     ''' <summary>
     ''' The SQL as SQLite runs it: "+" joining strings becomes "||" (numeric "+" stays), an int
     ''' IDENTITY primary key becomes an autoincrement rowid key (DELETE keeps its counter, as an
-    ''' IDENTITY seed), @@IDENTITY is the rowid of the last insert on the same connection, and
+    ''' IDENTITY seed), a CREATE TABLE's nvarchar columns compare text ignoring case, as SQL Server
+    ''' Compact does, @@IDENTITY is the rowid of the last insert on the same connection, and
     ''' INFORMATION_SCHEMA.TABLES lists the tables by TABLE_NAME.
     ''' </summary>
     Friend Shared Function SqlForSqlite(ByVal strSql As String) As String
         strSql = s_rxConcatenation.Replace(strSql, Function(m) If(m.Groups(1).Success, m.Value, " || "))
         strSql = s_rxIdentityKey.Replace(strSql, "INTEGER PRIMARY KEY AUTOINCREMENT")
+        If strSql.TrimStart().StartsWith("CREATE TABLE", StringComparison.OrdinalIgnoreCase) Then
+            strSql = s_rxTextColumn.Replace(strSql, "$0 COLLATE NOCASE")
+        End If
         strSql = s_rxLastIdentity.Replace(strSql, "last_insert_rowid()")
         Return s_rxTablesView.Replace(strSql, "(SELECT name AS TABLE_NAME, 'TABLE' AS TABLE_TYPE FROM sqlite_master WHERE type = 'table')")
     End Function
