@@ -197,7 +197,7 @@ void ITCSCAN_WinStopReading(int handle)
 void ITCSCAN_SetContinuousReadFlag(int handle, int on) { set_flag("continuous", on); }
 
 /* Blocks until a message is due: the scanners found (AllScanners), a cancel, or a barcode
- * once a read is armed (SetWaitEvent; the auto-read flag keeps it armed). Non-zero once closed. */
+ * while reading is on (SetWaitEvent plus the auto-read flag, until a cancel). Non-zero once closed. */
 int ITCSCAN_GetBarcodeMessage(int handle, int *type, int *data)
 {
     int result = -1;
@@ -217,8 +217,7 @@ int ITCSCAN_GetBarcodeMessage(int handle, int *type, int *data)
             result = 0;
             break;
         }
-        if (wait_event && (barcode_len = next_line(barcode, sizeof barcode)) >= 0) {
-            wait_event = auto_read;
+        if (wait_event && auto_read && (barcode_len = next_line(barcode, sizeof barcode)) >= 0) {
             *type = (unsigned)barcode_len > read_buffer_size || barcode_len > MAX_BARCODE
                         ? MSG_BARCODEDATA_ERROR : MSG_BARCODEDATA_READ;
             *data = *type == MSG_BARCODEDATA_READ ? 1 : E_RESPONSE_TOO_BIG;

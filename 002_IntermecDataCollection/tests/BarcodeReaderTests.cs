@@ -1,0 +1,109 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Threading;
+using System.Windows.Forms;
+using Xunit;
+
+namespace Intermec.DataCollection.Tests
+{
+    // Scans through the device stand-in (stubs/device): barcodes are the lines of ITC_SCAN_INPUT.
+    public class BarcodeReaderTests
+    {
+        static void ScanInput(params string[] lines)
+        {
+            string path = Path.GetTempFileName();
+            File.WriteAllLines(path, lines);
+            Environment.SetEnvironmentVariable("ITC_SCAN_INPUT", path);
+        }
+
+        // The events reach the thread that made the reader through its message queue. The readers are
+        // disposed as the program does it (BarcodeReader.Dispose), which lets the next one open.
+        static void PumpUntil(Func<bool> done)
+        {
+            DateTime until = DateTime.Now.AddSeconds(10);
+            while (!done() && DateTime.Now < until)
+            {
+                Application.DoEvents();
+                Thread.Sleep(10);
+            }
+        }
+
+        [Fact]
+        public void Read_ReturnsScannedTextAndSymbology()
+        {
+            ScanInput("4006381333931");
+            BarcodeReader reader = new BarcodeReader();
+            try
+            {
+                reader.Read();
+                Assert.Equal("4006381333931", reader.DataBufferToString());
+                Assert.Equal((uint)BarcodeReader.BARCODE_SYMBOLOGY_UPC, reader.BCSymbology);
+            }
+            finally
+            {
+                reader.Dispose();
+            }
+        }
+
+        [Fact]
+        public void Read_WithNoBarcode_ThrowsTimeout()
+        {
+            ScanInput();
+            BarcodeReader reader = new BarcodeReader();
+            try
+            {
+                BarcodeReaderException e = Assert.Throws<BarcodeReaderException>(() => reader.Read(100));
+                Assert.Equal("Timeout for Barcode Reader", e.Message);
+            }
+            finally
+            {
+                reader.Dispose();
+            }
+        }
+
+        [Fact]
+        public void ThreadedRead_RaisesBarcodeReadPerLineInOrder()
+        {
+            ScanInput("A-1", "B-2", "C-3");
+            List<string> read = new List<string>();
+            int thread = Thread.CurrentThread.ManagedThreadId;
+            BarcodeReader reader = new BarcodeReader();
+            try
+            {
+                reader.BarcodeRead += (sender, e) =>
+                {
+                    Assert.Equal(thread, Thread.CurrentThread.ManagedThreadId);
+                    read.Add(e.strDataBuffer);
+                };
+                reader.ThreadedRead(true);
+                PumpUntil(() => read.Count >= 3);
+            }
+            finally
+            {
+                reader.Dispose();
+            }
+            Assert.Equal(new[] { "A-1", "B-2", "C-3" }, read);
+        }
+
+        [Fact]
+        public void CancelRead_RaisesBarcodeReadCanceled()
+        {
+            ScanInput();
+            int canceled = 0;
+            BarcodeReader reader = new BarcodeReader();
+            try
+            {
+                reader.BarcodeReadCanceled += (sender, e) => canceled++;
+                reader.ThreadedRead(true);
+                reader.CancelRead(false);
+                PumpUntil(() => canceled > 0);
+            }
+            finally
+            {
+                reader.Dispose();
+            }
+            Assert.True(canceled > 0);
+        }
+    }
+}
