@@ -37,7 +37,8 @@ Public Class clsUploadHandler
                 mmMessage.Attachments.Add(New Attachment(strFile))
 
                 Using scClient As New SmtpClient(g_strSmtpHost, g_intSmtpPort)
-                    ' SmtpClient speaks TLS only after STARTTLS, so every SSL connect type uses it.
+                    ' SmtpClient speaks TLS only after STARTTLS: every connect type but Normal asks for
+                    ' it, and DirectSSL (TLS from the first byte) is not to be had.
                     scClient.EnableSsl = (g_strSmtpConnectType <> "Normal")
                     If g_strSmtpUsername.Length > 0 Then scClient.Credentials = New NetworkCredential(g_strSmtpUsername, g_strSmtpPassword)
                     scClient.Send(mmMessage)
@@ -48,7 +49,8 @@ Public Class clsUploadHandler
             Return True
 
         Catch ex As Exception
-            m_strLastError = "Upload failed: " & ex.Message
+            ' The innermost reason (such as "Connection refused") fits the status line.
+            m_strLastError = "Error: " & ex.GetBaseException().Message
             RaiseEvent OnStatusUpdate("Error", 0, 0)
             Return False
         End Try

@@ -453,6 +453,8 @@ Public Class frmMain
     End Function
 
     Private Sub m_objUploader_OnStatusUpdate(ByVal strStatus As String, ByVal intBytesSent As Integer, ByVal intBytesTotal As Integer) Handles m_objUploader.OnStatusUpdate
+        ' The progress bar lies over the status text: it is set first, so an error hides it.
+        SetProgress(intBytesSent, intBytesTotal)
         If strStatus = "Error" Then
             SetStatus(m_objUploader.LastError, False)
             ' Holds the error text on screen for 5 seconds before the next status overwrites it,
@@ -461,7 +463,6 @@ Public Class frmMain
         Else
             SetStatus(strStatus, False)
         End If
-        SetProgress(intBytesSent, intBytesTotal)
         Application.DoEvents()
     End Sub
 
@@ -498,9 +499,11 @@ Public Class frmMain
     End Sub
 
     Private Sub SetProgress(ByVal intSent As Integer, ByVal intTotal As Integer)
-        If Me.pbUpload.InvokeRequired Then
+        ' Through lblStatus, as the timer: the hidden bar has no handle yet, so under Mono its
+        ' InvokeRequired is False and a worker thread would create it and own it.
+        If Me.lblStatus.InvokeRequired Then
             Dim d As New InvokeSetProgress(AddressOf DelegateSetProgress)
-            Me.pbUpload.Invoke(d, New Object() {intSent, intTotal})
+            Me.lblStatus.Invoke(d, New Object() {intSent, intTotal})
         Else
             DelegateSetProgress(intSent, intTotal)
         End If

@@ -1,0 +1,86 @@
+Imports System.Diagnostics
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Text
+
+''' <summary>
+''' A finalized sale uploaded through clsUploadHandler to aiosmtpd on a free loopback port.
+''' </summary>
+Public Class UploadTests
+    Inherits TestFolders
+
+    Private ReadOnly m_lngSaleID As Long
+    Private ReadOnly m_lstStatus As New List(Of String)
+    Private m_intLastSent, m_intLastTotal As Integer
+
+    Public Sub New()
+        CreateDatabase()
+        CreateProduct("P1", "B1", "Widget, large", "6")
+        CreateProduct("P2", "B2", "Gadget", "1")
+        m_lngSaleID = CreateNewSale("C1", "Default", "R1")
+        AddSaleLine(m_lngSaleID, "P1", 2, 2.5D)
+        AddSaleLine(m_lngSaleID, "P2", 3, 4D)
+        FinalizeSale(m_lngSaleID)
+
+        g_strUploadEmailAddress = "sales@office.example" : g_strUploadEmailSubject = "Sales R1"
+        g_strSmtpEmail = "rep@device.example" : g_strSmtpHost = "127.0.0.1" : g_strSmtpConnectType = "Normal"
+        g_intSmtpPort = FreePort()
+    End Sub
+
+    Private Shared Function FreePort() As Integer
+        Dim tlListener As New TcpListener(IPAddress.Loopback, 0)
+        tlListener.Start()
+        FreePort = CType(tlListener.LocalEndpoint, IPEndPoint).Port
+        tlListener.Stop()
+    End Function
+
+    Private Function Upload(ByVal objUploader As clsUploadHandler) As Boolean
+        AddHandler objUploader.OnStatusUpdate, Sub(strStatus, intSent, intTotal)
+                                                   m_lstStatus.Add(strStatus) : m_intLastSent = intSent : m_intLastTotal = intTotal
+                                               End Sub
+        Return objUploader.UploadSale(m_lngSaleID)
+    End Function
+
+    <Fact>
+    Public Sub SaleIsMailedWithItsCsvAttached()
+        Dim strMailDir As String = Path.Combine(m_strRoot, "mail")
+        Dim prcSmtp As Process = Process.Start("/usr/bin/python3", "-m aiosmtpd -n -l 127.0.0.1:" & g_intSmtpPort & " -c aiosmtpd.handlers.Mailbox " & strMailDir)
+        Try
+            For i As Integer = 1 To 100
+                Try
+                    Using tcClient As New TcpClient("127.0.0.1", g_intSmtpPort) : End Using
+                    Exit For
+                Catch ex As SocketException
+                    Threading.Thread.Sleep(100)
+                End Try
+            Next
+
+            Assert.True(Upload(New clsUploadHandler()))
+        Finally
+            prcSmtp.Kill()
+        End Try
+
+        Dim strMessage As String = File.ReadAllText(Directory.GetFiles(Path.Combine(strMailDir, "new")).Single())
+        Assert.Contains("To: sales@office.example", strMessage)
+        Assert.Contains("From: rep@device.example", strMessage)
+        Assert.Contains("Subject: Sales R1", strMessage)
+        Dim strAttachment As String = strMessage.Substring(strMessage.IndexOf("attachment;")).Split(New String() {vbLf & vbLf, vbCrLf & vbCrLf}, StringSplitOptions.None)(1)
+        Dim astrLines() As String = Encoding.UTF8.GetString(Convert.FromBase64String(strAttachment)).TrimEnd().Split(ControlChars.Lf)
+        Assert.Equal(New String() {"CUSTOMER:,C1", "CODE,DESCRIPTION,PACKING,PRICE,QTY",
+                                   "P1,""Widget, large"",6," & CStr(2.5D) & ",2", "P2,Gadget,1,4,3"}, astrLines.Select(Function(s) s.TrimEnd(ControlChars.Cr)).ToArray())
+
+        Assert.True(m_intLastTotal > 0)
+        Assert.Equal(m_intLastTotal, m_intLastSent)
+    End Sub
+
+    <Fact>
+    Public Sub NothingListeningFailsAndLeavesTheSaleQueued()
+        Dim objUploader As New clsUploadHandler()
+
+        Assert.False(Upload(objUploader))
+        Assert.Equal("Error", m_lstStatus.Last())
+        Assert.NotEqual("", objUploader.LastError)
+        Assert.Equal(New List(Of Long) From {m_lngSaleID}, QuerySalesNeedUpload())
+    End Sub
+
+End Class
