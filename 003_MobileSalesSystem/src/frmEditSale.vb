@@ -281,6 +281,7 @@ Public Class frmEditSale
     '------------------------------------------------------------------------------------
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         Call ModDbSaleLine.DeleteSaleLine(m_lngSaleLineID)
+        Call ModBusinessLayer.RecalculateSaleTotal(g_lngCurrentSaleID)
         ' Reset so RefreshDisplay does not look for the deleted line.
         m_lngSaleLineID = -1
         Call SetCursorWait()
@@ -399,6 +400,7 @@ Public Class frmEditSale
         ' here and the fields are cleared.
         m_blnEditingSale = False
         Call SaveSaleLine(m_lngSaleLineID)
+        btnEdit.Text = "Edit"
         dgSale.Enabled = True
         btnAdd.Enabled = False
         btnClose.Enabled = True
