@@ -593,9 +593,9 @@ Public Class frmUpdateProgress
             DelegateSetCancelText("Cancel")
         End If
 
-        If butRetry.InvokeRequired Then
+        If Me.InvokeRequired Then
             Dim sstDelegate As New InvokeSetRetryEnable(AddressOf DelegateSetRetryEnable)
-            butRetry.Invoke(sstDelegate, New Object() {False})
+            Me.Invoke(sstDelegate, New Object() {False})
         Else
             DelegateSetRetryEnable(False)
         End If
@@ -626,9 +626,9 @@ Public Class frmUpdateProgress
             DelegateSetCancelText("Close")
         End If
 
-        If butRetry.InvokeRequired Then
+        If Me.InvokeRequired Then
             Dim sstDelegate As New InvokeSetRetryEnable(AddressOf DelegateSetRetryEnable)
-            butRetry.Invoke(sstDelegate, New Object() {True})
+            Me.Invoke(sstDelegate, New Object() {True})
         Else
             DelegateSetRetryEnable(True)
         End If
@@ -659,9 +659,9 @@ Public Class frmUpdateProgress
             DelegateSetCancelText("Close")
         End If
 
-        If butRetry.InvokeRequired Then
+        If Me.InvokeRequired Then
             Dim sstDelegate As New InvokeSetRetryEnable(AddressOf DelegateSetRetryEnable)
-            butRetry.Invoke(sstDelegate, New Object() {True})
+            Me.Invoke(sstDelegate, New Object() {True})
         Else
             DelegateSetRetryEnable(True)
         End If
@@ -692,18 +692,19 @@ Public Class frmUpdateProgress
             DelegateSetCancelText("Close")
         End If
 
-        If butRetry.InvokeRequired Then
+        If Me.InvokeRequired Then
             Dim sstDelegate As New InvokeSetRetryEnable(AddressOf DelegateSetRetryEnable)
-            butRetry.Invoke(sstDelegate, New Object() {False})
+            Me.Invoke(sstDelegate, New Object() {False})
         Else
             DelegateSetRetryEnable(False)
         End If
     End Sub
 
     Private Sub SetProgress(ByVal intValue As Integer, ByVal intMax As Integer)
-        If pbProgress.InvokeRequired Then
+        ' The bar and Retry start hidden, without a window of their own: invoke through the form.
+        If Me.InvokeRequired Then
             Dim sstDelegate As New InvokeSetProgress(AddressOf DelegateSetProgress)
-            pbProgress.Invoke(sstDelegate, New Object() {intValue, intMax})
+            Me.Invoke(sstDelegate, New Object() {intValue, intMax})
         Else
             DelegateSetProgress(intValue, intMax)
         End If
