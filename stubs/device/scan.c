@@ -32,6 +32,7 @@ static int current_handle, closed, wait_event, auto_read, cancel_pending, all_sc
 static int discarded_messages, discarded_bytes, next_device, port_index, bt_index;
 static unsigned read_buffer_size = 2048;
 static int input_fd = -1, input_len;
+static char input_path[1024];
 static char input[MAX_BARCODE * 2];
 static char barcode[MAX_BARCODE];
 static int barcode_len;
@@ -124,10 +125,15 @@ static int open_reader(int *handle, const char *device)
     *handle = ++current_handle;
     closed = wait_event = auto_read = cancel_pending = notified = next_device = 0;
     all_scanners = device && strcmp(device, "AllScanners") == 0;
-    if (input_fd >= 0)
-        close(input_fd);
-    input_fd = -1;
-    input_len = 0;
+    /* A new reader of the same input goes on where the last one stopped: each line is one scan. */
+    const char *path = getenv("ITC_SCAN_INPUT");
+    if (!path || strcmp(path, input_path) != 0) {
+        if (input_fd >= 0)
+            close(input_fd);
+        input_fd = -1;
+        input_len = 0;
+        snprintf(input_path, sizeof input_path, "%s", path ? path : "");
+    }
     pthread_cond_broadcast(&scan_wake);
     pthread_mutex_unlock(&scan_lock);
     return 0;
