@@ -18,4 +18,12 @@ Public MustInherit Class TestFolders
         CheckAppFileStructure()
     End Sub
 
+    ' A loopback port that nothing listens on, for a server the test starts.
+    Protected Shared Function FreePort() As Integer
+        Dim tlListener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        tlListener.Start()
+        FreePort = CType(tlListener.LocalEndpoint, Net.IPEndPoint).Port
+        tlListener.Stop()
+    End Function
+
 End Class

@@ -48,13 +48,6 @@ Public Class UpdateTests
         Return m_lstServers.Last()
     End Function
 
-    Private Shared Function FreePort() As Integer
-        Dim tlListener As New TcpListener(IPAddress.Loopback, 0)
-        tlListener.Start()
-        FreePort = CType(tlListener.LocalEndpoint, IPEndPoint).Port
-        tlListener.Stop()
-    End Function
-
     ' The stand-in's host takes the folder above its exe as the web root.
     Private Sub StartWebService()
         Dim strWebRoot As String = Path.Combine(m_strRoot, "web")

@@ -27,13 +27,6 @@ Public Class UploadTests
         g_intSmtpPort = FreePort()
     End Sub
 
-    Private Shared Function FreePort() As Integer
-        Dim tlListener As New TcpListener(IPAddress.Loopback, 0)
-        tlListener.Start()
-        FreePort = CType(tlListener.LocalEndpoint, IPEndPoint).Port
-        tlListener.Stop()
-    End Function
-
     Private Function Upload(ByVal objUploader As clsUploadHandler) As Boolean
         AddHandler objUploader.OnStatusUpdate, Sub(strStatus, intSent, intTotal)
                                                    m_lstStatus.Add(strStatus) : m_intLastSent = intSent : m_intLastTotal = intTotal
