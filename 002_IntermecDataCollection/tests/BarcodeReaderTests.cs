@@ -17,9 +17,9 @@ namespace Intermec.DataCollection.Tests
             Environment.SetEnvironmentVariable("ITC_SCAN_INPUT", path);
         }
 
-        // The events reach the thread that made the reader through its message queue. The readers are
+        // The events reach the thread that made the reader (or imager) through its message queue. The readers are
         // disposed as the program does it (BarcodeReader.Dispose), which lets the next one open.
-        static void PumpUntil(Func<bool> done)
+        internal static void PumpUntil(Func<bool> done)
         {
             DateTime until = DateTime.Now.AddSeconds(10);
             while (!done() && DateTime.Now < until)

@@ -43,17 +43,6 @@ namespace Intermec.DataCollection.Tests
             Environment.SetEnvironmentVariable("ITC_IMAGER_TRIGGER", path);
         }
 
-        // The events reach the thread that made the object through its message queue.
-        static void PumpUntil(Func<bool> done)
-        {
-            DateTime until = DateTime.Now.AddSeconds(10);
-            while (!done() && DateTime.Now < until)
-            {
-                Application.DoEvents();
-                Thread.Sleep(10);
-            }
-        }
-
         [Fact]
         public void SnapShot_WritesThePictureAtTheDevicePath()
         {
@@ -75,7 +64,7 @@ namespace Intermec.DataCollection.Tests
                     form.Controls.Add(imager);
                     form.Show();
                     imager.VideoRunning = true;
-                    PumpUntil(() => imager.Image != null);
+                    BarcodeReaderTests.PumpUntil(() => imager.Image != null);
                     Assert.NotNull(imager.Image);
                     Assert.Equal(new Size(40, 30), imager.Image.Size);
                 }
@@ -147,7 +136,7 @@ namespace Intermec.DataCollection.Tests
                 capture.Scenario2.Mode = scenario.ModeType.Regular;
                 capture.Scenario2.Apply();
                 Trigger("2");
-                PumpUntil(() => captured != null);
+                BarcodeReaderTests.PumpUntil(() => captured != null);
             }
             Assert.NotNull(captured);
             Assert.Equal(2, captured.Scenario);
@@ -166,7 +155,7 @@ namespace Intermec.DataCollection.Tests
                 capture.FileNameTemplate = "page";
                 Assert.Throws<Exception>(() => new DocumentCapture());
                 Trigger("");
-                PumpUntil(() => captured != null);
+                BarcodeReaderTests.PumpUntil(() => captured != null);
             }
             Assert.NotNull(captured);
             Assert.Equal(Path.Combine(root, "docs", "page0.jpg"), captured.DocCapFile);
