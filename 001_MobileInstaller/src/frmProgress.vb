@@ -9,6 +9,7 @@ Public Class frmProgress
         pbProgress.Maximum = intMax
         pbProgress.Value = intValue
         Me.Refresh()
+        Application.DoEvents()
     End Sub
 
 End Class

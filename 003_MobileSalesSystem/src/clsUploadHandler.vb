@@ -33,8 +33,8 @@ Public Class clsUploadHandler
             intTotal = CInt(New FileInfo(strFile).Length)
 
             RaiseEvent OnStatusUpdate("Sending sale " & lngSaleID, 0, intTotal)
-            Using mmMessage As New MailMessage(g_strSmtpEmail, g_strUploadEmailAddress, g_strUploadEmailSubject, "")
-                mmMessage.Attachments.Add(New Attachment(strFile))
+            Using mmMessage As New MailMessage(g_strSmtpEmail, g_strUploadEmailAddress, g_strUploadEmailSubject, ""), atFile As New Attachment(strFile)
+                mmMessage.Attachments.Add(atFile)
 
                 Using scClient As New SmtpClient(g_strSmtpHost, g_intSmtpPort)
                     ' SmtpClient speaks TLS only after STARTTLS: every connect type but Normal asks for

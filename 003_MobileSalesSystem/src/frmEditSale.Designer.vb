@@ -82,6 +82,7 @@ Partial Class frmEditSale
         Me.dgSale.Location = New System.Drawing.Point(0, 85)
         Me.dgSale.Name = "dgSale"
         Me.dgSale.PreferredRowHeight = 28
+        Me.dgSale.ReadOnly = True
         Me.dgSale.RowHeadersVisible = False
         Me.dgSale.Size = New System.Drawing.Size(238, 161)
         Me.dgSale.TabIndex = 4

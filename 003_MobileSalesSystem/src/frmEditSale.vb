@@ -623,7 +623,7 @@ Public Class frmEditSale
         ' Key events go to the focused control, so this handler is attached to every input control
         ' as well as the form. Holding the key runs a Honeywell decode, and releasing it cancels
         ' the decode in the KeyUp handler.
-        If e.KeyCode = SCAN_KEY Then
+        If e.KeyCode = SCAN_KEY OrElse e.KeyCode = Keys.PrintScreen Then
             If m_daHoneywellScanner IsNot Nothing Then
                 Call m_daHoneywellScanner.ScanBarcode()
             End If
@@ -643,7 +643,7 @@ Public Class frmEditSale
                                            btnDelete.KeyUp, btnEdit.KeyUp, btnFinalize.KeyUp, _
                                            dgSale.KeyUp, txtProductCode.KeyUp, _
                                            txtQuantity.KeyUp, txtProductPrice.KeyUp
-        If e.KeyCode = SCAN_KEY Then
+        If e.KeyCode = SCAN_KEY OrElse e.KeyCode = Keys.PrintScreen Then
             If m_daHoneywellScanner IsNot Nothing Then
                 Call m_daHoneywellScanner.CancelScanBarcode()
             End If

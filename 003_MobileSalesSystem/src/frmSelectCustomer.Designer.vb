@@ -77,6 +77,7 @@ Partial Class frmSelectCustomer
         Me.dgCustomer.Location = New System.Drawing.Point(0, 51)
         Me.dgCustomer.Name = "dgCustomer"
         Me.dgCustomer.PreferredRowHeight = 28
+        Me.dgCustomer.ReadOnly = True
         Me.dgCustomer.Size = New System.Drawing.Size(239, 195)
         Me.dgCustomer.TabIndex = 4
         Me.dgCustomer.TableStyles.Add(Me.DataGridTableStyle1)

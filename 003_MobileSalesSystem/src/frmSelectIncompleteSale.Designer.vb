@@ -66,6 +66,7 @@ Partial Class frmSelectIncompleteSale
         Me.dgCustomer.BackgroundColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer))
         Me.dgCustomer.Location = New System.Drawing.Point(3, 32)
         Me.dgCustomer.Name = "dgCustomer"
+        Me.dgCustomer.ReadOnly = True
         Me.dgCustomer.Size = New System.Drawing.Size(232, 205)
         Me.dgCustomer.TabIndex = 2
         Me.dgCustomer.TableStyles.Add(Me.DataGridTableStyle1)

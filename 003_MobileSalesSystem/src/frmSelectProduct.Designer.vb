@@ -75,6 +75,7 @@ Partial Class frmSelectProduct
         Me.dgProduct.Location = New System.Drawing.Point(0, 23)
         Me.dgProduct.Name = "dgProduct"
         Me.dgProduct.PreferredRowHeight = 28
+        Me.dgProduct.ReadOnly = True
         Me.dgProduct.Size = New System.Drawing.Size(239, 223)
         Me.dgProduct.TabIndex = 2
         Me.dgProduct.TableStyles.Add(Me.DataGridTableStyle1)

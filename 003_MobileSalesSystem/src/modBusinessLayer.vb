@@ -336,7 +336,7 @@ Module modBusinessLayer
 
         ' The name is the rep code, customer code, sale ID and sale type joined by underscores. It
         ' ends with a 14-digit timestamp and ".csv", e.g. "R1_C9_42_S_" followed by the digits.
-        GenerateExportCsvName = CStr(dbRow.Item("SaleRepCode") & "_" & dbRow.Item("SaleCustomerCode") & "_" & dbRow.Item("SaleID") & "_" & dbRow.Item("SaleType") & "_" & CDate(dbRow.Item("SaleTimestamp")).ToString("yyyyMMddhhmmss") & ".csv")
+        GenerateExportCsvName = CStr(dbRow.Item("SaleRepCode") & "_" & dbRow.Item("SaleCustomerCode") & "_" & dbRow.Item("SaleID") & "_" & dbRow.Item("SaleType") & "_" & CDate(dbRow.Item("SaleTimestamp")).ToString("yyyyMMddHHmmss") & ".csv")
 
         ' Release data
         dbRow = Nothing

@@ -64,8 +64,7 @@ Module modErrorHandling
 
         Dim sbErrorText As New System.Text.StringBuilder()
 
-        ' hh is the 12-hour clock and no AM/PM is written, so 14:05:00 logs as 02:05:00.
-        sbErrorText.AppendLine(" Timestamp: " & Now.ToString("yyyy/MM/dd hh:mm:ss"))
+        sbErrorText.AppendLine(" Timestamp: " & Now.ToString("yyyy/MM/dd HH:mm:ss"))
         sbErrorText.AppendLine(" Message  : " & ex.Message)
         If ex.InnerException IsNot Nothing Then sbErrorText.AppendLine(" Inner Ex.: " & ex.InnerException.ToString)
 

@@ -32,6 +32,9 @@ Public Module modMain
             'Set mouse cursor to wait cursor.
             modGeneral.SetCursorWait()
 
+            'Load the configuration data into cache.
+            modConfiguration.LoadConfigurationData()
+
             'Check file structure.
             modFilesPaths.CheckAppFileStructure()
 
@@ -43,9 +46,6 @@ Public Module modMain
 
             'Backup application database.
             modDatabase.BackupDatabase()
-
-            'Load the configuration data into cache.
-            modConfiguration.LoadConfigurationData()
 
             'Upgrade the application settings if new application version.
             modConfiguration.UpgradeAppSettings()

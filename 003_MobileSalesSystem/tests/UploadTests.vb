@@ -76,4 +76,18 @@ Public Class UploadTests
         Assert.Equal(New List(Of Long) From {m_lngSaleID}, QuerySalesNeedUpload())
     End Sub
 
+    <Fact>
+    Public Sub SecondTryWithNothingListeningFailsOnTheConnectionAgain()
+        Dim objUploader As New clsUploadHandler()
+        Assert.False(Upload(objUploader))
+        Dim strFirstError As String = objUploader.LastError
+
+        ' Run as the program runs it, off the form's thread: an export error stops it at a message box.
+        Dim tskSecond As Task(Of Boolean) = Task.Run(Function() objUploader.UploadSale(m_lngSaleID))
+        Assert.True(tskSecond.Wait(30000))
+        Assert.False(tskSecond.Result)
+        Assert.Equal(strFirstError, objUploader.LastError)
+        Assert.Equal("Sending sale " & m_lngSaleID, m_lstStatus(m_lstStatus.Count - 2))
+    End Sub
+
 End Class
