@@ -602,7 +602,7 @@ namespace Intermec.DataCollection
             if (BarcodeRead != null)
             {
                 byte[] data = new byte[BCDataBufferSize];
-                if (_SymbologyMask == -1)
+                if (_SymbologyMask != 0)
                 {
                     if (!UseOldRead)
                     {
@@ -687,7 +687,10 @@ namespace Intermec.DataCollection
 
         private void BarcodeReadEvent(object mySender, EventArgs myArgs)
         {
-            BarcodeRead(this, bcArgs);
+            if ((_SymbologyMask & (1 << (bcArgs.Symbology - 1))) != 0)
+            {
+                BarcodeRead(this, bcArgs);
+            }
             bcArgs = null;
         }
 

@@ -86,6 +86,30 @@ namespace Intermec.DataCollection.Tests
             Assert.Equal(new[] { "A-1", "B-2", "C-3" }, read);
         }
 
+        // The stand-in's barcodes are UPC/EAN (ITC_SCAN_SYMBOLOGY unset).
+        [Theory]
+        [InlineData(BarcodeReader.BARCODE_SYMBOLOGY_UPC_MASK | BarcodeReader.BARCODE_SYMBOLOGY_CODE128_MASK, 2)]
+        [InlineData(BarcodeReader.BARCODE_SYMBOLOGY_CODE128_MASK, 0)]
+        public void ThreadedRead_RaisesBarcodeReadOnlyForTheSymbologiesOfTheMask(int mask, int events)
+        {
+            ScanInput("4006381333931", "5012345678900");
+            int read = 0;
+            DateTime until = DateTime.Now.AddSeconds(1);
+            BarcodeReader reader = new BarcodeReader();
+            try
+            {
+                reader.SymbologyMask = mask;
+                reader.BarcodeRead += (sender, e) => read++;
+                reader.ThreadedRead(true);
+                PumpUntil(() => DateTime.Now > until);
+            }
+            finally
+            {
+                reader.Dispose();
+            }
+            Assert.Equal(events, read);
+        }
+
         [Fact]
         public void CancelRead_RaisesBarcodeReadCanceled()
         {
