@@ -111,23 +111,24 @@ namespace Intermec.DataCollection.Tests
         }
 
         [Fact]
-        public void CancelRead_RaisesBarcodeReadCanceled()
+        public void CancelRead_RaisesBarcodeReadCanceledOnceWithTheDiscardedMessages()
         {
-            ScanInput();
-            int canceled = 0;
+            ScanInput("A-1", "B-2");
+            List<BarcodeReadCancelEventArgs> canceled = new List<BarcodeReadCancelEventArgs>();
+            DateTime until = DateTime.Now.AddSeconds(1);
             BarcodeReader reader = new BarcodeReader();
             try
             {
-                reader.BarcodeReadCanceled += (sender, e) => canceled++;
-                reader.ThreadedRead(true);
-                reader.CancelRead(false);
-                PumpUntil(() => canceled > 0);
+                reader.BarcodeReadCanceled += (sender, e) => canceled.Add(e);
+                reader.CancelRead(true);
+                PumpUntil(() => DateTime.Now > until);
             }
             finally
             {
                 reader.Dispose();
             }
-            Assert.True(canceled > 0);
+            Assert.Single(canceled);
+            Assert.Equal(2, canceled[0].TotalDiscardedMessages);
         }
     }
 }

@@ -202,7 +202,7 @@ void ITCSCAN_WinStopReading(int handle)
 
 void ITCSCAN_SetContinuousReadFlag(int handle, int on) { set_flag("continuous", on); }
 
-/* Blocks until a message is due: the scanners found (AllScanners), a cancel, or a barcode
+/* Blocks until a message is due: the scanners found (AllScanners), a CancelNetRead, or a barcode
  * while reading is on (SetWaitEvent plus the auto-read flag, until a cancel). Non-zero once closed. */
 int ITCSCAN_GetBarcodeMessage(int handle, int *type, int *data)
 {
@@ -273,7 +273,8 @@ void GetScannedDataValues(int handle, int *bytes, int *symbology_id, int *data_t
 
 void GetScannedDataBuffer(int handle, void *buffer) { memcpy(buffer, barcode, barcode_len); }
 
-static void cancel(int flush)
+/* A network read's cancel is posted to the reading thread; CancelRead's is not (its caller raises the event). */
+static void cancel(int flush, int post)
 {
     char line[MAX_BARCODE];
     int len;
@@ -284,14 +285,14 @@ static void cancel(int flush)
         discarded_bytes += len;
     }
     wait_event = 0;
-    cancel_pending = 1;
+    cancel_pending = post;
     pthread_cond_broadcast(&scan_wake);
     pthread_mutex_unlock(&scan_lock);
 }
 
 int ITCSCAN_CancelRead(int handle, int flush, int *messages, int *bytes)
 {
-    cancel(flush);
+    cancel(flush, 0);
     *messages = discarded_messages;
     *bytes = discarded_bytes;
     return 0;
@@ -299,7 +300,7 @@ int ITCSCAN_CancelRead(int handle, int flush, int *messages, int *bytes)
 
 int ITCSCAN_CancelNetRead(int handle, int flush)
 {
-    cancel(flush);
+    cancel(flush, 1);
     return 0;
 }
 
