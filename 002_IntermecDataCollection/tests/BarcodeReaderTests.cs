@@ -1,5 +1,6 @@
 using System;
 using System.Collections.Generic;
+using System.Diagnostics;
 using System.IO;
 using System.Threading;
 using System.Windows.Forms;
@@ -53,7 +54,9 @@ namespace Intermec.DataCollection.Tests
             BarcodeReader reader = new BarcodeReader();
             try
             {
-                BarcodeReaderException e = Assert.Throws<BarcodeReaderException>(() => reader.Read(100));
+                Stopwatch watch = Stopwatch.StartNew();
+                BarcodeReaderException e = Assert.Throws<BarcodeReaderException>(() => reader.Read(300));
+                Assert.True(watch.ElapsedMilliseconds >= 300);
                 Assert.Equal("Timeout for Barcode Reader", e.Message);
             }
             finally

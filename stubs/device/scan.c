@@ -157,8 +157,15 @@ int ITCSCAN_OldRead(int handle, unsigned char *buffer, unsigned size, unsigned *
 {
     char line[MAX_BARCODE];
     int len;
+    struct timespec start, now;
+    clock_gettime(CLOCK_MONOTONIC, &start);
     pthread_mutex_lock(&scan_lock);
-    len = next_line(line, sizeof line);
+    while ((len = next_line(line, sizeof line)) < 0 && clock_gettime(CLOCK_MONOTONIC, &now) == 0
+           && (now.tv_sec - start.tv_sec) * 1000 + (now.tv_nsec - start.tv_nsec) / 1000000 < timeout) {
+        pthread_mutex_unlock(&scan_lock);
+        usleep(50000);   /* look at the input again in 50 ms, up to the timeout (ms) */
+        pthread_mutex_lock(&scan_lock);
+    }
     pthread_mutex_unlock(&scan_lock);
     if (len < 0)
         return E_READ_TIMEOUT;
