@@ -592,7 +592,7 @@ namespace Intermec.DataCollection
 
 							if(null != bmp[ptr] && null != this)
 							{
-								this.Invoke(new EventHandler(PictureBoxLoad));
+								PixBox.Invoke(new EventHandler(PictureBoxLoad));
 							}
 						}
 					}

@@ -72,6 +72,24 @@ namespace Intermec.DataCollection.Tests
         }
 
         [Fact]
+        public void VideoRunning_ShowsAPreviewFrameInTheCallersPictureBox()
+        {
+            using (Form form = new Form())
+            {
+                PictureBox box = new PictureBox();
+                form.Controls.Add(box);
+                form.Show();
+                using (Imager imager = new Imager(box))
+                {
+                    imager.VideoRunning = true;
+                    BarcodeReaderTests.PumpUntil(() => box.Image != null);
+                    Assert.NotNull(box.Image);
+                    Assert.Equal(new Size(40, 30), box.Image.Size);
+                }
+            }
+        }
+
+        [Fact]
         public void GetRawImage_ReturnsThePictureBytes()
         {
             byte[] buffer = new byte[65536];
