@@ -36,10 +36,10 @@ namespace Intermec.DataCollection.Tests
             Directory.Delete(root, true);
         }
 
-        void Trigger(string line)
+        void Trigger(params string[] lines)
         {
             string path = Path.Combine(root, "trigger");
-            File.WriteAllText(path, line + "\n");
+            File.WriteAllLines(path, lines);
             Environment.SetEnvironmentVariable("ITC_IMAGER_TRIGGER", path);
         }
 
@@ -145,17 +145,22 @@ namespace Intermec.DataCollection.Tests
         }
 
         [Fact]
-        public void SignatureCapture2_RaisesCaptureWithTheWrittenFile()
+        public void SignatureCapture2_RaisesDirectionWithTheMovement_AndCaptureWithTheWrittenFile()
         {
             CaptureEventArgs captured = null;
+            DirectionEventArgs direction = null;
             using (SignatureCapture2 capture = new SignatureCapture2())
             {
                 capture.Capture += (sender, e) => captured = e;
+                capture.Direction += (sender, e) => direction = e;
                 capture.Scenario2.Mode = scenario.ModeType.Regular;
                 capture.Scenario2.Apply();
-                Trigger("2");
+                Trigger("direction 9", "2");
                 BarcodeReaderTests.PumpUntil(() => captured != null);
             }
+            Assert.NotNull(direction);
+            Assert.Equal(new[] { true, false, false, true, false, false },
+                new[] { direction.MoveUp, direction.MoveDown, direction.MoveLeft, direction.MoveRight, direction.MoveForward, direction.MoveBackward });
             Assert.NotNull(captured);
             Assert.Equal(2, captured.Scenario);
             Assert.Equal(Path.Combine(root, "SigCap.jpg"), captured.Filename);
@@ -163,18 +168,23 @@ namespace Intermec.DataCollection.Tests
         }
 
         [Fact]
-        public void DocumentCapture_RaisesCaptureWithThePath_AndRefusesASecondInstance()
+        public void DocumentCapture_RaisesGuidanceWithTheCode_AndCaptureWithThePath_AndRefusesASecondInstance()
         {
             DocumentCaptureEventArgs captured = null;
+            GuidanceEventArgs guidance = null;
             using (DocumentCapture capture = new DocumentCapture())
             {
                 capture.Capture += (sender, e) => captured = e;
+                capture.Guidance += (sender, e) => guidance = e;
                 capture.CapturedDocumentLocation = @"\docs";
                 capture.FileNameTemplate = "page";
                 Assert.Throws<Exception>(() => new DocumentCapture());
-                Trigger("");
+                Trigger("guidance 4", "");
                 BarcodeReaderTests.PumpUntil(() => captured != null);
             }
+            Assert.NotNull(guidance);
+            Assert.Equal(new[] { false, true, false, false },
+                new[] { guidance.InternalError, guidance.ImagerFar, guidance.FocusCheckFailure, guidance.ImagerSharp });
             Assert.NotNull(captured);
             Assert.Equal(Path.Combine(root, "docs", "page0.jpg"), captured.DocCapFile);
             Assert.Equal(image, File.ReadAllBytes(captured.DocCapFile));

@@ -6,7 +6,9 @@
  * captures. Device paths (\dir\name) map into the folder ITC_DEVICE_ROOT. Each line of the file
  * or FIFO named by ITC_IMAGER_TRIGGER is one pull of the trigger, read while the imager is open:
  * a signature capture of the scenario the line names (1-4, enabled ones only), or a document
- * capture while document capture is enabled. See README.md, "Stand-ins (stubs/)". */
+ * capture while document capture is enabled; "direction N" and "guidance N" instead deliver
+ * signature capture's direction (movement N) and document capture's guidance (code N).
+ * See README.md, "Stand-ins (stubs/)". */
 #include <fcntl.h>
 #include <pthread.h>
 #include <stdio.h>
@@ -23,7 +25,9 @@
 #define SIGCAP_HANDLE 2
 #define MSG_IMAGE_READY 0x401
 #define SIGCAP_EVENT_TOGGLE 1
+#define SIGCAP_EVENT_DIRECTION 2
 #define DOCCAP_DOCUMENT_CAPTURE 5
+#define DOCCAP_IMAGE_ISCP_EVENT 6
 #define IMAGER_VERSION 4.0            /* the library switches image conditioning on above 3.9 */
 #define CONDITIONING_MAJOR 1          /* image conditioning version 1.1 */
 #define CONDITIONING_MINOR 1
@@ -180,8 +184,8 @@ int StartSigCap2Thread_Dispatch(void *hWnd, int *retHandle)
 
 void StopSigCap2Thread(void) { LOCKED(sigcap = 0); }
 
-/* Blocks until a message: picture ready (video handle, while video runs) or a signature capture
- * (signature capture handle, on a trigger pull); -1 once the session or its thread has ended. */
+/* Blocks until a message: picture ready (video handle, while video runs) or a signature capture or
+ * direction (signature capture handle, on a trigger pull); -1 once the session or its thread has ended. */
 int ITCIMAGER_GetMessage(int pHandle, int *iMsgType, int *iMsgData1, int *iMsgData2)
 {
     int mine = session;
@@ -206,11 +210,11 @@ int ITCIMAGER_GetMessage(int pHandle, int *iMsgType, int *iMsgData1, int *iMsgDa
             for (int s = 0; s < SCENARIOS; s++)
                 any |= scenario_values[s][1];
             if (any && next_trigger(line, sizeof line)) {
-                int s = atoi(line) - 1;
-                if (s >= 0 && s < SCENARIOS && scenario_values[s][1] && capture_scenario(s)) {
-                    *iMsgType = SIGCAP_EVENT_TOGGLE;
+                int s = atoi(line) - 1, direction = strncmp(line, "direction ", 10) == 0;
+                if (direction || (s >= 0 && s < SCENARIOS && scenario_values[s][1] && capture_scenario(s))) {
+                    *iMsgType = direction ? SIGCAP_EVENT_DIRECTION : SIGCAP_EVENT_TOGGLE;
                     *iMsgData1 = 0;
-                    *iMsgData2 = s;
+                    *iMsgData2 = direction ? atoi(line + 10) : s;
                     result = 0;
                 }
             }
@@ -396,7 +400,8 @@ void SetDocCapRuningStatus(int DocCapStatus) { }
 
 /* Blocks until a trigger pull while document capture is enabled (setting 0x77 0x40): the image
  * is written as folder\<file name><next file number>.jpg, its path delivered in UTF-16 with its
- * terminating zero (no bytes when it could not be written); -1 once the imager is closed. */
+ * terminating zero (no bytes when it could not be written), or a "guidance N" line's guidance
+ * event; -1 once the imager is closed. */
 int GetPDCImageEvent(int pHandle, int *eAttribId, unsigned char *EventMessage, int nMaxBytesInEventMessage, int *nBytesInEventMessage)
 {
     int mine = session;
@@ -410,6 +415,14 @@ int GetPDCImageEvent(int pHandle, int *eAttribId, unsigned char *EventMessage, i
             result = -1;
         } else if (block_value(0x77, 0x40) && next_trigger(line, sizeof line)) {
             int number = atoi(pdc_attribute[11]), len = 0;
+            if (strncmp(line, "guidance ", 9) == 0) {   /* DOCCAP_EVENT, DOCCAP_FAILURE_EVENT, the code in byte 5 */
+                unsigned char guidance[6] = { 0x50, 0xc3, 0, 0, 0, (unsigned char)atoi(line + 9) };
+                memcpy(EventMessage, guidance, sizeof guidance);
+                *eAttribId = DOCCAP_IMAGE_ISCP_EVENT;
+                *nBytesInEventMessage = sizeof guidance;
+                pthread_mutex_unlock(&imager_lock);
+                return 0;
+            }
             snprintf(device_path, sizeof device_path, "%s\\%s%d.jpg", pdc_attribute[1],
                      pdc_attribute[2][0] ? pdc_attribute[2] : "Doc", number);
             snprintf(pdc_attribute[11], sizeof pdc_attribute[11], "%d", number + 1);
