@@ -1,5 +1,6 @@
 using System;
 using System.Collections.Generic;
+using System.Diagnostics;
 using System.IO;
 using System.Threading;
 using System.Windows.Forms;
@@ -53,7 +54,9 @@ namespace Intermec.DataCollection.Tests
             BarcodeReader reader = new BarcodeReader();
             try
             {
-                BarcodeReaderException e = Assert.Throws<BarcodeReaderException>(() => reader.Read(100));
+                Stopwatch watch = Stopwatch.StartNew();
+                BarcodeReaderException e = Assert.Throws<BarcodeReaderException>(() => reader.Read(300));
+                Assert.True(watch.ElapsedMilliseconds >= 300);
                 Assert.Equal("Timeout for Barcode Reader", e.Message);
             }
             finally
@@ -86,24 +89,49 @@ namespace Intermec.DataCollection.Tests
             Assert.Equal(new[] { "A-1", "B-2", "C-3" }, read);
         }
 
-        [Fact]
-        public void CancelRead_RaisesBarcodeReadCanceled()
+        // The stand-in's barcodes are UPC/EAN (ITC_SCAN_SYMBOLOGY unset).
+        [Theory]
+        [InlineData(BarcodeReader.BARCODE_SYMBOLOGY_UPC_MASK | BarcodeReader.BARCODE_SYMBOLOGY_CODE128_MASK, 2)]
+        [InlineData(BarcodeReader.BARCODE_SYMBOLOGY_CODE128_MASK, 0)]
+        public void ThreadedRead_RaisesBarcodeReadOnlyForTheSymbologiesOfTheMask(int mask, int events)
         {
-            ScanInput();
-            int canceled = 0;
+            ScanInput("4006381333931", "5012345678900");
+            int read = 0;
+            DateTime until = DateTime.Now.AddSeconds(1);
             BarcodeReader reader = new BarcodeReader();
             try
             {
-                reader.BarcodeReadCanceled += (sender, e) => canceled++;
+                reader.SymbologyMask = mask;
+                reader.BarcodeRead += (sender, e) => read++;
                 reader.ThreadedRead(true);
-                reader.CancelRead(false);
-                PumpUntil(() => canceled > 0);
+                PumpUntil(() => DateTime.Now > until);
             }
             finally
             {
                 reader.Dispose();
             }
-            Assert.True(canceled > 0);
+            Assert.Equal(events, read);
+        }
+
+        [Fact]
+        public void CancelRead_RaisesBarcodeReadCanceledOnceWithTheDiscardedMessages()
+        {
+            ScanInput("A-1", "B-2");
+            List<BarcodeReadCancelEventArgs> canceled = new List<BarcodeReadCancelEventArgs>();
+            DateTime until = DateTime.Now.AddSeconds(1);
+            BarcodeReader reader = new BarcodeReader();
+            try
+            {
+                reader.BarcodeReadCanceled += (sender, e) => canceled.Add(e);
+                reader.CancelRead(true);
+                PumpUntil(() => DateTime.Now > until);
+            }
+            finally
+            {
+                reader.Dispose();
+            }
+            Assert.Single(canceled);
+            Assert.Equal(2, canceled[0].TotalDiscardedMessages);
         }
     }
 }
