@@ -55,7 +55,7 @@ Module modMain
         ' Load install.xml
         frm.SetProgress("Initializing...", 1, 2)
         Dim docsettings As XmlDocument
-        Dim xeSetting As XmlElement
+        Dim xeSetting As XmlNode
         Dim xeInstall As XmlElement
         Try
             docsettings = New XmlDocument
@@ -66,6 +66,9 @@ Module modMain
             xeInstall = docsettings.DocumentElement
             ' The root element must be named "install".
             If xeInstall.Name <> "install" Then
+                frm.Close()
+                frm.Dispose()
+                frm = Nothing
                 MsgBox("Install Failed!" & vbCrLf & _
                        "Install settings are the wrong format.", _
                        MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground Or MsgBoxStyle.SystemModal, _
@@ -110,8 +113,7 @@ Module modMain
         intTotal = CountRequired(xeInstall) + 1
         frm.SetProgress("Installing support files...", intProgress, intTotal)
         Try
-            ' Support CABs install in document order, and the first failure skips the rest. Every
-            ' child of the root must be an element for this loop's cast.
+            ' Support CABs install in document order, and the first failure skips the rest.
             For Each xeSetting In xeInstall
                 If xeSetting.Name = "requiredcab" Then
                     frm.SetProgress("Installing support files...", intProgress, intTotal)
@@ -183,12 +185,12 @@ Module modMain
     End Sub
 
     ''' <summary>
-    ''' Uses the same element test as the install loop, so the progress maximum matches the steps
+    ''' Uses the same name test as the install loop, so the progress maximum matches the steps
     ''' taken.
     ''' </summary>
     Private Function CountRequired(ByVal xeInstall As XmlElement) As Integer
         Dim intCount As Integer
-        Dim xeSetting As XmlElement
+        Dim xeSetting As XmlNode
         For Each xeSetting In xeInstall
             If xeSetting.Name = "requiredcab" Then
                 intCount += 1
