@@ -150,7 +150,6 @@ namespace Intermec.DataCollection
             {
                 FormsCtrl = null;
             }
-            numberOfBarcodeReadInstance--;
             GC.SuppressFinalize(this);
         }
 
@@ -179,6 +178,7 @@ namespace Intermec.DataCollection
                         {
                         }
                     }
+                    numberOfBarcodeReadInstance--;
                     hr.hResult = ITCScanWrapper.ITCSCAN_Close(_comHandle);
                 }
                 _comHandle = 0;
@@ -346,10 +346,12 @@ namespace Intermec.DataCollection
             if (FlushBufferedData)
             {
                 BCTotalDiscardedMessages = discardedMessages;
+                BCTotalDiscardedBytes = discardedBytes;
             }
             else
             {
                 BCTotalDiscardedMessages = 0;
+                BCTotalDiscardedBytes = 0;
             }
             if (BarcodeReadCanceled != null)
             {
@@ -713,6 +715,11 @@ namespace Intermec.DataCollection
                     }
                     bcErrArgs = new BarcodeReadErrorEventArgs(errorCode, message);
                 }
+                if (FormsCtrl == null)
+                {
+                    BarcodeReadErrorEventInfo(this, bcErrArgs);
+                    return;
+                }
                 try
                 {
                     FormsCtrl.Invoke(new EventHandler(BarcodeReadErrorEventInfo));
@@ -797,7 +804,7 @@ namespace Intermec.DataCollection
                     {
                         removedDevice = Devices[removedIndex];
                     }
-                    if (DeviceCount > 0)
+                    if (removedDevice != null)
                     {
                         newDevices = Array.CreateInstance(deviceType, DeviceCount - 1);
                         int target = 0;

@@ -45,6 +45,14 @@ namespace Intermec.DataCollection
             set
             {
                 _scannerPort = value;
+                Barcode1.setScannerPort(value);
+                Barcode2.setScannerPort(value);
+                Barcode3.setScannerPort(value);
+                Barcode4.setScannerPort(value);
+                Barcode5.setScannerPort(value);
+                Barcode6.setScannerPort(value);
+                Barcode7.setScannerPort(value);
+                Barcode8.setScannerPort(value);
             }
         }
         static void CheckSymbologyOptionsScannerName(string scannerName)
@@ -472,6 +480,10 @@ namespace Intermec.DataCollection
 
         public void Dispose()
         {
+            if (this._scannerPort == null)
+            {
+                return;
+            }
             CheckSymbologyOptionsScannerName(this._scannerPort);
 
             Dispose(true);

@@ -23,6 +23,7 @@ namespace Intermec.DataCollection
                             message = "Invalid FilterGrid string";
                             break;
                         case -100:
+                            message = "Exception in Barcode COM wrapper hResult " + _lasthResult.ToString("X");
                             break;
                         case -1056702410:
                             message = "Too many instances of BarcodeReader class";

@@ -52,7 +52,7 @@ namespace Intermec.DataCollection
                                                     dataBytes,
                                                     ref lenData);
                 utilities.RegCloseKey(phkResult);
-                DefaultScannerName = System.Text.Encoding.Unicode.GetString(dataBytes, 0, lenData);
+                DefaultScannerName = System.Text.Encoding.Unicode.GetString(dataBytes, 0, lenData).TrimEnd('\0');
             }
             else
             {
@@ -89,7 +89,7 @@ namespace Intermec.DataCollection
                                                     dataBytes,
                                                     ref lenData);
                 utilities.RegCloseKey(phkResult);
-                return System.Text.Encoding.Unicode.GetString(dataBytes, 0, lenData);
+                return System.Text.Encoding.Unicode.GetString(dataBytes, 0, lenData).TrimEnd('\0');
             }
             else
             {

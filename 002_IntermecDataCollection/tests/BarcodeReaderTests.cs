@@ -47,6 +47,26 @@ namespace Intermec.DataCollection.Tests
             }
         }
 
+        // A reader disposed as a component (using block, container) lets the next one open as well.
+        [Fact]
+        public void Read_AfterAReaderDisposedThroughIDisposable()
+        {
+            ScanInput("4006381333931");
+            using (new BarcodeReader())
+            {
+            }
+            BarcodeReader reader = new BarcodeReader();
+            try
+            {
+                reader.Read();
+                Assert.Equal("4006381333931", reader.DataBufferToString());
+            }
+            finally
+            {
+                reader.Dispose();
+            }
+        }
+
         [Fact]
         public void Read_WithNoBarcode_ThrowsTimeout()
         {

@@ -16,6 +16,8 @@ namespace Intermec.DataCollection.Tests
                 symbology.UPCEan.UPCAXmitAsEan13 = true;
                 Assert.Equal(12, symbology.Code93.length1);
                 Assert.True(symbology.UPCEan.UPCAXmitAsEan13);
+                symbology.EanUPC.UPCAXmitAsEan13 = false;
+                Assert.False(symbology.EanUPC.UPCAXmitAsEan13);
                 SymbologyException e = Assert.Throws<SymbologyException>(() => symbology.Code93.length1 = 300);
                 Assert.Equal("Exception, allow value 0 - 255", e.Message);
                 Assert.Equal(12, symbology.Code93.length1);
