@@ -341,6 +341,7 @@ namespace Intermec.DataCollection {
                                     catch (System.ArgumentException asynCallException)
                                     {
                                         System.String message = asynCallException.Message;
+                                        this.docArgs = null;
                                     }                                
                                 }
                                 
@@ -364,10 +365,12 @@ namespace Intermec.DataCollection {
                                 catch (System.ArgumentException asynCallException)
                                 {
                                     System.String message = asynCallException.Message;
+                                    this.ErrorArgs = null;
                                 }
                                 catch (System.Exception e)
                                 {
                                     System.String message = e.Message;
+                                    this.ErrorArgs = null;
                                 }
                                 
                             }                           
@@ -417,6 +420,7 @@ namespace Intermec.DataCollection {
                                 catch (System.ArgumentException asynCallException)
                                 {
                                     System.String message = asynCallException.Message;
+                                    this.guidArgs = null;
                                 }
 
                             }
@@ -440,6 +444,7 @@ namespace Intermec.DataCollection {
                                 catch (System.ArgumentException asynCallException)
                                 {
                                     System.String message = asynCallException.Message;
+                                    this.docArgs = null;
                                 }                                
                             }
                                 
@@ -485,10 +490,12 @@ namespace Intermec.DataCollection {
                                 catch (System.ArgumentException asynCallException)
                                 {
                                     System.String message = asynCallException.Message;
+                                    this.ErrorArgs = null;
                                 }
                                 catch (System.Exception e)
                                 {
                                     System.String message = e.Message;
+                                    this.ErrorArgs = null;
                                 }
                                
                             }
@@ -577,10 +584,12 @@ namespace Intermec.DataCollection {
                             catch (System.ArgumentException asynCallException)
                             {
                                 System.String message = asynCallException.Message;
+                                this.ErrorArgs = null;
                             }
                             catch (System.Exception e)
                             {
                                 System.String message = e.Message;
+                                this.ErrorArgs = null;
                             }
                         }
                         break;
@@ -643,6 +652,7 @@ namespace Intermec.DataCollection {
 			{
                 ITCIMAGER_Close();
                 numberOfInstance--;
+                ImageOpenSuccess = false;
 			}
 
 			if(MDIImageConditioning != null)
@@ -826,7 +836,7 @@ namespace Intermec.DataCollection {
 						{
 							inStrTmp = inStr.Remove(inStr.Length - 1, 1);
 							inStr = inStrTmp;
-							inStrTmp.Trim();
+							inStr = inStrTmp.Trim();
 						}
 
 						// Step  3. insure that inStr begines with a '\'                    
@@ -854,6 +864,10 @@ namespace Intermec.DataCollection {
 					{                        
                         DocCapResult = -12; // Failed set the file location.
                     }       
+				}
+				catch (DocumentCaptureException)
+				{
+					throw;
 				}
 				catch (System.Exception e)
 				{
@@ -924,6 +938,10 @@ namespace Intermec.DataCollection {
 					{                        
 						DocCapResult = -16; // Failed set the file name.
 					}       
+				}
+				catch (DocumentCaptureException)
+				{
+					throw;
 				}
 				catch (System.Exception e)
 				{

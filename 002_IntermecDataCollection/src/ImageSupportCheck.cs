@@ -102,8 +102,6 @@ namespace Intermec.DataCollection
                     {
                         _DocCapSupport = false;
                     }
-
-                    ITCIMAGER_Close();
                 }
 
             }
@@ -115,6 +113,14 @@ namespace Intermec.DataCollection
             catch (System.Exception ex)
             {
                 throw new System.Exception(ex.Message);
+            }
+            finally
+            {
+                // the imager is open when it reported image support
+                if (_ImageSupport)
+                {
+                    ITCIMAGER_Close();
+                }
             }
         }
 

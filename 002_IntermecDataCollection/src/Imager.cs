@@ -377,16 +377,27 @@ namespace Intermec.DataCollection
 				e.ToString();
 			}
 
+			bool started = false;
 			try
 			{
 				// Turn on video to get it running		
 				hResult = ITCIMAGER_WinAsyncRead2(ref instanceHandle, (int)PicSize, false);
-
+				started = (hResult == SUCCESS);
 			}
 			catch(System.MissingMethodException e)
 			{
 				e.ToString();
 				throw new Exception("The ITCIMAGER_WinAsyncRead2 method or ITCImager.dll does not exist. Install the latest DC_NET.CAB file.");
+			}
+			finally
+			{
+				// the imager opened above is closed again when its video does not start
+				if(!started)
+				{
+					ITCIMAGER_Close();
+					ImageOpenSuccess = false;
+					numberOfInstance--;
+				}
 			}
 
 			if(hResult == SUCCESS)
@@ -1032,7 +1043,7 @@ namespace Intermec.DataCollection
 					throw new System.NullReferenceException();
 				}
 
-				if(value > 0 && value < 256)
+				if(value >= 0 && value < 256)
 				{
 					_Brightness = value;
 

@@ -647,14 +647,14 @@ public class scenario
 		{
 			set
 			{
-				SetScenarioImageQuality(Index, value);
-
 				if (value != _QualitySetting)
 				{
 					TestValues((int)value, 0, 100, "QualitySetting");
 					_QualitySetting = value;
 					DirtyQualitySetting = true;
 				}
+
+				SetScenarioImageQuality(Index, value);
 			}
 			get
 			{
@@ -740,12 +740,13 @@ public class scenario
 				}
 				else
 				{
-					//now because a file name may not include a "." we should remove it for the host
-					string[] words = strOriginalFileName.Split('.');
+					//now because a file name may not include a "." we should cut the file name (not its folders) there for the host
+					int nameStart = strOriginalFileName.LastIndexOf('\\') + 1;
+					string[] words = strOriginalFileName.Substring(nameStart).Split('.');
 
 					if (words.Length > 1)
 					{
-						_Filename = words[0];
+						_Filename = strOriginalFileName.Substring(0, nameStart) + words[0];
 					}
 					else
 					{
@@ -847,7 +848,7 @@ public class scenario
 		{
 			set
 			{
-				TestValues((int)value.Length, 0, 64, "CaptionString");
+				TestValues(value == null ? 0 : value.Length, 0, 64, "CaptionString");
 				_CaptionString = value;
 
 				SetScenarioCaptionString(Index, _CaptionString);

@@ -152,6 +152,7 @@ namespace Intermec.DataCollection
             this.Scenario4 = new scenario(3);
 
             int iResult;
+            bool started = false;
 
             try
             {
@@ -168,11 +169,21 @@ namespace Intermec.DataCollection
                 {
                     throw new Exception("Failed on signature capture.");
                 }
+                started = true;
             }
             catch (MissingMethodException ex)
             {
                 ex.Message.ToString();
                 throw new Exception("The StartSigCap2Thread_Dispatch does not exist. Need update itcimager.dll");
+            }
+            finally
+            {
+                // the imager opened above is closed again when signature capture does not start
+                if (!started && this.ImageOpenSuccess)
+                {
+                    ITCIMAGER_Close();
+                    this.ImageOpenSuccess = false;
+                }
             }
 
             this._InstanceHandle = lHandle;
@@ -327,6 +338,7 @@ namespace Intermec.DataCollection
                             catch (Exception e)
                             {
                                 e.Message.ToString();
+                                this.scArgs = null;
                             }
                         }
 
@@ -346,6 +358,7 @@ namespace Intermec.DataCollection
                             catch (Exception e)
                             {
                                 e.Message.ToString();
+                                this.DirectionArgs = null;
                             }
                         }
 

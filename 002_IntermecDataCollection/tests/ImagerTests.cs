@@ -1,4 +1,5 @@
 using System;
+using System.Collections.Generic;
 using System.Drawing;
 using System.Drawing.Imaging;
 using System.IO;
@@ -51,6 +52,22 @@ namespace Intermec.DataCollection.Tests
                 imager.SnapShot(@"\pictures\snap.bmp");
             }
             Assert.Equal(image, File.ReadAllBytes(Path.Combine(root, "pictures", "snap.bmp")));
+        }
+
+        [Fact]
+        public void Imager_WhoseVideoDoesNotStart_LeavesTheImagerToTheNextClient()
+        {
+            Environment.SetEnvironmentVariable("ITC_IMAGER_VIDEO_FAILS", "1");
+            try
+            {
+                Assert.Throws<ImagerException>(() => new Imager());
+            }
+            finally
+            {
+                Environment.SetEnvironmentVariable("ITC_IMAGER_VIDEO_FAILS", null);
+            }
+            Assert.True(new ImageSupportInfo().SupportImage);
+            new Imager().Dispose();
         }
 
         [Fact]
@@ -168,6 +185,44 @@ namespace Intermec.DataCollection.Tests
         }
 
         [Fact]
+        public void SignatureCapture2_CaptionStringNull_DisablesTheCaption()
+        {
+            using (SignatureCapture2 capture = new SignatureCapture2())
+            {
+                capture.Scenario1.CaptionPosition = scenario.CaptionPositionType.Disabled;
+                capture.Scenario1.CaptionString = null;
+                Assert.Null(capture.Scenario1.CaptionString);
+            }
+        }
+
+        [Fact]
+        public void SignatureCapture2_AfterAHandlerThrows_RaisesCaptureWithTheNextCapturesFileAndScenario()
+        {
+            List<CaptureEventArgs> captured = new List<CaptureEventArgs>();
+            using (SignatureCapture2 capture = new SignatureCapture2())
+            {
+                capture.Capture += (sender, e) =>
+                {
+                    captured.Add(e);
+                    if (captured.Count == 1)
+                    {
+                        throw new InvalidOperationException("the handler fails once");
+                    }
+                };
+                capture.Scenario1.Mode = scenario.ModeType.Regular;
+                capture.Scenario1.Apply();
+                capture.Scenario3.Mode = scenario.ModeType.Regular;
+                capture.Scenario3.Filename = @"\other";
+                capture.Scenario3.Apply();
+                Trigger("1", "3");
+                BarcodeReaderTests.PumpUntil(() => captured.Count == 2);
+            }
+            Assert.Equal(2, captured.Count);
+            Assert.Equal(3, captured[1].Scenario);
+            Assert.Equal(Path.Combine(root, "other.jpg"), captured[1].Filename);
+        }
+
+        [Fact]
         public void DocumentCapture_RaisesGuidanceWithTheCode_AndCaptureWithThePath_AndRefusesASecondInstance()
         {
             DocumentCaptureEventArgs captured = null;
@@ -188,6 +243,18 @@ namespace Intermec.DataCollection.Tests
             Assert.NotNull(captured);
             Assert.Equal(Path.Combine(root, "docs", "page0.jpg"), captured.DocCapFile);
             Assert.Equal(image, File.ReadAllBytes(captured.DocCapFile));
+        }
+
+        [Fact]
+        public void DocumentCapture_DisposedThroughItsInterfaceAndAgain_ClosesOnlyItsOwnImager()
+        {
+            DocumentCapture first = new DocumentCapture();
+            ((IDisposable)first).Dispose();
+            using (DocumentCapture second = new DocumentCapture())
+            {
+                first.Dispose();
+                Assert.Throws<Exception>(() => new DocumentCapture());
+            }
         }
     }
 }

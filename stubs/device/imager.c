@@ -168,7 +168,8 @@ int ITCIMAGER_Close(void)
 
 void Image_Close_Only(void) { ITCIMAGER_Close(); }
 void ITCImagerVersion(double *fVersion) { *fVersion = IMAGER_VERSION; }
-int ITCIMAGER_WinAsyncRead2(int *instanceHandle, int PicSize, int bSigCap) { LOCKED(streaming = 1); *instanceHandle = VIDEO_HANDLE; return 0; }
+/* The video does not start (result -1) while ITC_IMAGER_VIDEO_FAILS is set. */
+int ITCIMAGER_WinAsyncRead2(int *instanceHandle, int PicSize, int bSigCap) { if (getenv("ITC_IMAGER_VIDEO_FAILS")) return -1; LOCKED(streaming = 1); *instanceHandle = VIDEO_HANDLE; return 0; }
 int ITCIMAGER_StopAsync(void *aHandle, int SigCap) { LOCKED(streaming = video = 0); return 0; }
 void SetVideoRunning(int aHandle, int OnOff) { LOCKED(video = OnOff); }
 void UseJPG4Transport(int Usage) { jpg_transport = Usage; }
