@@ -392,7 +392,7 @@ namespace Intermec.DataCollection
 			finally
 			{
 				// the imager opened above is closed again when its video does not start
-				if(!started)
+				if(!started && ImageOpenSuccess)
 				{
 					ITCIMAGER_Close();
 					ImageOpenSuccess = false;
