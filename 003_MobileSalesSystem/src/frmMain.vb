@@ -116,8 +116,7 @@ Public Class frmMain
     End Sub
 
     Private Sub butSendNow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butSendNow.Click
-        ' A non-empty thread field means a worker is still running, and this check is the only
-        ' guard against starting a second one.
+        ' A non-empty thread field means a worker is still running.
         If m_tUploadUpdateThread Is Nothing Then
             butSendNow.Enabled = False
 
@@ -184,10 +183,14 @@ Public Class frmMain
         frmLogOn = New frmLogOn
         timUpdateAnnounce.Enabled = False
         dlgResult = frmLogOn.ShowDialog()
+        frmLogOn.Dispose()
+        frmLogOn = Nothing
 
         If dlgResult = Windows.Forms.DialogResult.OK Then
             frmSettings = New frmSettings
             dlgResult = frmSettings.ShowDialog()
+            frmSettings.Dispose()
+            frmSettings = Nothing
         End If
 
         ' This runs whether or not the log-on and settings dialogs returned OK.
@@ -302,10 +305,12 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Overwrites the thread field without checking it.
+    ''' Starts no second worker while one is still running: a sale finished meanwhile waits for
+    ''' the timer.
     ''' </summary>
     Private Sub InitiateUploadCheck()
         'Start the upload/update check thread 
+        If m_tUploadUpdateThread IsNot Nothing Then Exit Sub
         m_tUploadUpdateThread = New Threading.Thread(AddressOf UploadUpdateWorker)
         m_tUploadUpdateThread.Start()
     End Sub

@@ -11,11 +11,12 @@ Public Class frmUpdate
         Dim dlgResult As DialogResult = ofdCsvSelect.ShowDialog()
         If dlgResult = DialogResult.OK Then
             'Grab the file path and file name
-            m_fiCustomersFile = New FileInfo(ofdCsvSelect.FileName)
+            Dim fiFile As New FileInfo(ofdCsvSelect.FileName)
 
-            If m_fiCustomersFile.Exists = False Then
+            If fiFile.Exists = False Then
                 MsgBox("File does not exist.", MsgBoxStyle.Critical)
             Else
+                m_fiCustomersFile = fiFile
                 ' The box shows only the file name. The full path stays in the FileInfo for the
                 ' update.
                 Me.txtCustomersFile.Text = m_fiCustomersFile.Name
@@ -30,11 +31,12 @@ Public Class frmUpdate
         Dim dlgResult As DialogResult = ofdCsvSelect.ShowDialog()
         If dlgResult = DialogResult.OK Then
             'Grab the file path and file name.
-            m_fiProductsFile = New FileInfo(ofdCsvSelect.FileName)
+            Dim fiFile As New FileInfo(ofdCsvSelect.FileName)
 
-            If m_fiProductsFile.Exists = False Then
+            If fiFile.Exists = False Then
                 MsgBox("File does not exist.", MsgBoxStyle.Critical)
             Else
+                m_fiProductsFile = fiFile
                 Me.txtProductsFile.Text = m_fiProductsFile.Name
                 ValidateFormState()
             End If

@@ -423,7 +423,8 @@ Public Class frmUpdateProgress
 
     Private Sub ImportCustomers(ByVal dsCustomers As System.Data.DataSet)
         Dim sqlcCommand As New Data.SqlServerCe.SqlCeCommand, sqlcConn As Data.SqlServerCe.SqlCeConnection
-        Dim sqlcResults As Data.SqlServerCe.SqlCeResultSet
+        Dim sqlcResults As Data.SqlServerCe.SqlCeResultSet = Nothing
+        Dim sqlcTransaction As Data.SqlServerCe.SqlCeTransaction
 
         Dim drRow As DataRow
 
@@ -432,43 +433,55 @@ Public Class frmUpdateProgress
         Dim intCount As Integer = 0, intMax As Integer
 
         SetStatus("Clearing customers...")
-        DeleteAllCustomers()
-
-        SetStatus("Importing customers...")
 
         sqlcConn = SQLCEConnect()
 
-        sqlcCommand = New Data.SqlServerCe.SqlCeCommand("SELECT * FROM [Customer]", sqlcConn)
+        ' The old customers go in one transaction with the new ones: a row that fails, or a cancel,
+        ' closes the connection uncommitted, which rolls the delete back.
+        sqlcTransaction = sqlcConn.BeginTransaction()
+        Try
+            sqlcCommand = New Data.SqlServerCe.SqlCeCommand("DELETE FROM [Customer]", sqlcConn)
+            sqlcCommand.Transaction = sqlcTransaction
+            sqlcCommand.ExecuteNonQuery()
+            sqlcCommand.Dispose()
 
-        sqlcResults = sqlcCommand.ExecuteResultSet(Data.SqlServerCe.ResultSetOptions.Updatable Or Data.SqlServerCe.ResultSetOptions.Scrollable)
-        sqlcCommand.Dispose()
+            SetStatus("Importing customers...")
 
-        intMax = dsCustomers.Tables(0).Rows.Count
-        For Each drRow In dsCustomers.Tables(0).Rows
-            With drRow
-                If intCount Mod PROGRESS_DISPLAY_STEP = PROGRESS_DISPLAY_STEP - 1 Then
-                    SetStatus("Importing customer " & intCount + 1 & "/" & intMax & "...")
-                    SetProgress(intCount, intMax)
-                End If
+            sqlcCommand = New Data.SqlServerCe.SqlCeCommand("SELECT * FROM [Customer]", sqlcConn)
+            sqlcCommand.Transaction = sqlcTransaction
 
-                sqlcRecord = sqlcResults.CreateRecord()
+            sqlcResults = sqlcCommand.ExecuteResultSet(Data.SqlServerCe.ResultSetOptions.Updatable Or Data.SqlServerCe.ResultSetOptions.Scrollable)
+            sqlcCommand.Dispose()
 
-                sqlcRecord.SetString(0, .Item("cmCode"))
-                sqlcRecord.SetString(1, .Item("cmName"))
-                If .Item("cmPriceCat").ToString.Length = 0 Then
-                    sqlcRecord.SetInt32(2, 1)
-                Else
-                    sqlcRecord.SetInt32(2, .Item("cmPriceCat"))
-                End If
+            intMax = dsCustomers.Tables(0).Rows.Count
+            For Each drRow In dsCustomers.Tables(0).Rows
+                With drRow
+                    If intCount Mod PROGRESS_DISPLAY_STEP = PROGRESS_DISPLAY_STEP - 1 Then
+                        SetStatus("Importing customer " & intCount + 1 & "/" & intMax & "...")
+                        SetProgress(intCount, intMax)
+                    End If
 
-                sqlcResults.Insert(sqlcRecord)
-                intCount += 1
-            End With
-        Next
+                    sqlcRecord = sqlcResults.CreateRecord()
 
-        sqlcResults.Close()
+                    sqlcRecord.SetString(0, .Item("cmCode"))
+                    sqlcRecord.SetString(1, .Item("cmName"))
+                    If .Item("cmPriceCat").ToString.Length = 0 Then
+                        sqlcRecord.SetInt32(2, 1)
+                    Else
+                        sqlcRecord.SetInt32(2, .Item("cmPriceCat"))
+                    End If
 
-        SQLCEDisconnect(sqlcConn)
+                    sqlcResults.Insert(sqlcRecord)
+                    intCount += 1
+                End With
+            Next
+
+            sqlcTransaction.Commit()
+        Finally
+            If sqlcResults IsNot Nothing Then sqlcResults.Close()
+
+            SQLCEDisconnect(sqlcConn)
+        End Try
 
         SetProgress(0, 0)
     End Sub
@@ -481,8 +494,9 @@ Public Class frmUpdateProgress
         Dim strColumnNames As New List(Of String)
 
         Dim sqlcCommand As New Data.SqlServerCe.SqlCeCommand, sqlcConn As Data.SqlServerCe.SqlCeConnection
-        Dim sqlcProducts As Data.SqlServerCe.SqlCeResultSet
-        Dim sqlcSizes As Data.SqlServerCe.SqlCeResultSet
+        Dim sqlcProducts As Data.SqlServerCe.SqlCeResultSet = Nothing
+        Dim sqlcSizes As Data.SqlServerCe.SqlCeResultSet = Nothing
+        Dim sqlcTransaction As Data.SqlServerCe.SqlCeTransaction
 
         Dim drRow As DataRow
         Dim i, intMax As Integer, lngProductID As Long
@@ -502,65 +516,82 @@ Public Class frmUpdateProgress
 
 
         SetStatus("Clearing products...")
-        DeleteAllProductPrices()
-        DeleteAllProducts()
-
-        SetStatus("Importing products...")
 
         sqlcConn = SQLCEConnect()
 
-        sqlcCommand = New Data.SqlServerCe.SqlCeCommand("SELECT * FROM [Product]", sqlcConn)
-        sqlcProducts = sqlcCommand.ExecuteResultSet(Data.SqlServerCe.ResultSetOptions.Updatable Or Data.SqlServerCe.ResultSetOptions.Scrollable)
-        sqlcCommand.Dispose()
+        ' As with the customers: the old products and prices are deleted in the same transaction as
+        ' the new ones are inserted, so a failed row or a cancel keeps them.
+        sqlcTransaction = sqlcConn.BeginTransaction()
+        Try
+            sqlcCommand = New Data.SqlServerCe.SqlCeCommand("DELETE FROM [ProductPrice]", sqlcConn)
+            sqlcCommand.Transaction = sqlcTransaction
+            sqlcCommand.ExecuteNonQuery()
+            sqlcCommand.Dispose()
 
-        sqlcCommand = New Data.SqlServerCe.SqlCeCommand("SELECT * FROM [ProductPrice]", sqlcConn)
-        sqlcSizes = sqlcCommand.ExecuteResultSet(Data.SqlServerCe.ResultSetOptions.Updatable Or Data.SqlServerCe.ResultSetOptions.Scrollable)
-        sqlcCommand.Dispose()
+            sqlcCommand = New Data.SqlServerCe.SqlCeCommand("DELETE FROM [Product]", sqlcConn)
+            sqlcCommand.Transaction = sqlcTransaction
+            sqlcCommand.ExecuteNonQuery()
+            sqlcCommand.Dispose()
 
-        intMax = dsProducts.Tables(0).Rows.Count
-        For Each drRow In dsProducts.Tables(0).Rows
-            With drRow
-                If intCount Mod PROGRESS_DISPLAY_STEP = PROGRESS_DISPLAY_STEP - 1 Then
-                    SetStatus("Importing product " & intCount + 1 & "/" & intMax & "...")
-                    SetProgress(intCount, intMax)
-                End If
+            SetStatus("Importing products...")
 
-                sqlcProductsRecord = sqlcProducts.CreateRecord()
+            sqlcCommand = New Data.SqlServerCe.SqlCeCommand("SELECT * FROM [Product]", sqlcConn)
+            sqlcCommand.Transaction = sqlcTransaction
+            sqlcProducts = sqlcCommand.ExecuteResultSet(Data.SqlServerCe.ResultSetOptions.Updatable Or Data.SqlServerCe.ResultSetOptions.Scrollable)
+            sqlcCommand.Dispose()
 
-                ' skip the ProductID (auto-increment) column
-                sqlcProductsRecord.SetString(1, .Item("pmCode"))
-                sqlcProductsRecord.SetString(2, .Item("pmBarCode"))
-                sqlcProductsRecord.SetString(3, .Item("pmDesc"))
-                sqlcProductsRecord.SetString(4, .Item("Packing"))
+            sqlcCommand = New Data.SqlServerCe.SqlCeCommand("SELECT * FROM [ProductPrice]", sqlcConn)
+            sqlcCommand.Transaction = sqlcTransaction
+            sqlcSizes = sqlcCommand.ExecuteResultSet(Data.SqlServerCe.ResultSetOptions.Updatable Or Data.SqlServerCe.ResultSetOptions.Scrollable)
+            sqlcCommand.Dispose()
 
-                sqlcProducts.Insert(sqlcProductsRecord, Data.SqlServerCe.DbInsertOptions.KeepCurrentPosition)
-
-                ' get ProductID (auto-increment) from inserted record
-                lngProductID = sqlcProducts.GetInt32(0)
-
-                For i = 0 To strColumnNames.Count - 1
-                    ' if column given is empty or DBNull, skip
-                    If IsDBNull(.Item(strColumnNames(i))) OrElse .Item(strColumnNames(i)).ToString.Length = 0 Then
-                        Continue For
+            intMax = dsProducts.Tables(0).Rows.Count
+            For Each drRow In dsProducts.Tables(0).Rows
+                With drRow
+                    If intCount Mod PROGRESS_DISPLAY_STEP = PROGRESS_DISPLAY_STEP - 1 Then
+                        SetStatus("Importing product " & intCount + 1 & "/" & intMax & "...")
+                        SetProgress(intCount, intMax)
                     End If
 
-                    sqlcSizesRecord = sqlcSizes.CreateRecord()
+                    sqlcProductsRecord = sqlcProducts.CreateRecord()
 
-                    sqlcSizesRecord.SetInt32(1, lngProductID)
-                    sqlcSizesRecord.SetInt32(2, i + 1)
-                    sqlcSizesRecord.SetDecimal(3, .Item(strColumnNames(i)))
+                    ' skip the ProductID (auto-increment) column
+                    sqlcProductsRecord.SetString(1, .Item("pmCode"))
+                    sqlcProductsRecord.SetString(2, .Item("pmBarCode"))
+                    sqlcProductsRecord.SetString(3, .Item("pmDesc"))
+                    sqlcProductsRecord.SetString(4, .Item("Packing"))
 
-                    sqlcSizes.Insert(sqlcSizesRecord)
-                Next
+                    sqlcProducts.Insert(sqlcProductsRecord, Data.SqlServerCe.DbInsertOptions.PositionOnInsertedRow)
 
-                intCount += 1
-            End With
-        Next
+                    ' get ProductID (auto-increment) from inserted record
+                    lngProductID = sqlcProducts.GetInt32(0)
 
-        sqlcSizes.Close()
-        sqlcProducts.Close()
+                    For i = 0 To strColumnNames.Count - 1
+                        ' if column given is empty or DBNull, skip
+                        If IsDBNull(.Item(strColumnNames(i))) OrElse .Item(strColumnNames(i)).ToString.Length = 0 Then
+                            Continue For
+                        End If
 
-        SQLCEDisconnect(sqlcConn)
+                        sqlcSizesRecord = sqlcSizes.CreateRecord()
+
+                        sqlcSizesRecord.SetInt32(1, lngProductID)
+                        sqlcSizesRecord.SetInt32(2, i + 1)
+                        sqlcSizesRecord.SetDecimal(3, .Item(strColumnNames(i)))
+
+                        sqlcSizes.Insert(sqlcSizesRecord)
+                    Next
+
+                    intCount += 1
+                End With
+            Next
+
+            sqlcTransaction.Commit()
+        Finally
+            If sqlcSizes IsNot Nothing Then sqlcSizes.Close()
+            If sqlcProducts IsNot Nothing Then sqlcProducts.Close()
+
+            SQLCEDisconnect(sqlcConn)
+        End Try
         SetProgress(0, 0)
     End Sub
 

@@ -317,7 +317,14 @@ Module modBusinessLayer
     ''' <param name="lngSaleLineID">Sale line ID</param>
     Public Sub RemoveSaleLine(ByVal lngSaleLineID As Long)
 
+        Dim lngSaleID As Long
+
+        ' Get sale line data
+        lngSaleID = GetSaleLineSaleID(lngSaleLineID)
+
         modDbSaleLine.DeleteSaleLine(lngSaleLineID)
+        ' The total is recalculated once the line is gone, so it no longer includes it.
+        RecalculateSaleTotal(lngSaleID)
 
     End Sub
 

@@ -39,12 +39,16 @@ Module modErrorHandling
             ' Don't do anything
         Finally
             If objErrWriter IsNot Nothing Then
-                objErrWriter.Flush() : objErrWriter.Close()
-                objErrWriter.Dispose()
+                Try
+                    objErrWriter.Flush() : objErrWriter.Close()
+                    objErrWriter.Dispose()
+                Catch
+                    ' Don't do anything
+                End Try
             End If
 
             ' The file stream is disposed on its own too, because the writer is still Nothing if
-            ' the failure came before it was created.
+            ' the failure came before it was created, and a failed flush leaves it open.
             If objErrorFile IsNot Nothing Then
                 Try
                     objErrorFile.Dispose() : objErrorFile = Nothing

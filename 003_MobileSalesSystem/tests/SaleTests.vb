@@ -50,6 +50,26 @@ Public Class SaleTests
     End Sub
 
     <Fact>
+    Public Sub DeletingALineRecalculatesTheTotal()
+        AddLine("P1", 4)
+        Dim lngSaleLineID As Long = AddLine("P2", 2)
+        AddLine("P2", 1)
+        RemoveSaleLine(lngSaleLineID)
+        Assert.Equal(11.25D, GetSaleTotal(m_lngSaleID))
+
+        ' Delete on the sale screen, on the line chosen in the grid.
+        g_lngCurrentSaleID = m_lngSaleID
+        Using frm As New frmEditSale
+            frm.Show()
+            frm.dgSale.CurrentRowIndex = 1
+            frm.btnDelete.PerformClick()
+            frm.Close()
+        End Using
+        Assert.Equal(1, GetSaleLinesDataSet(m_lngSaleID).Tables(0).Rows.Count)
+        Assert.Equal(10D, GetSaleTotal(m_lngSaleID))
+    End Sub
+
+    <Fact>
     Public Sub FinalizeMovesTheSaleToTheUploadQueue()
         AddLine("P1", 1)
         FinalizeSale(m_lngSaleID)

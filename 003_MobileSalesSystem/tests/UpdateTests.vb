@@ -109,6 +109,25 @@ Public Class UpdateTests
     End Sub
 
     <Fact>
+    Public Sub FailingRowKeepsTheCustomersAndProductsThere()
+        CreateCustomer("OLD", "Kept", 1)
+        CreateProductPrice(CreateProduct("OLDP", "B0", "Kept", "1"), 1, 9D)
+        Dim strCustomers As String = Path.Combine(m_strRoot, "csv", "customers.csv"), strProducts As String = Path.Combine(m_strRoot, "csv", "products.csv")
+        Dim strGoodCustomers As String = File.ReadAllText(strCustomers)
+        File.AppendAllText(strCustomers, "C3,Cafe,two" & vbLf)
+        Assert.StartsWith("Error importing customers!|", RunUpdate(Sub(frm) frm.StartLocalUpdate(strCustomers, strProducts)))
+        Assert.Equal(1L, GetCustomerCount())
+        Assert.Equal("Kept", GetCustomerName("OLD"))
+
+        File.WriteAllText(strCustomers, strGoodCustomers)
+        File.AppendAllText(strProducts, "P3,B3,Thing,1,cheap," & vbLf)
+        Assert.StartsWith("Error importing products!|", RunUpdate(Sub(frm) frm.StartLocalUpdate(strCustomers, strProducts)))
+        Assert.Equal(2L, GetCustomerCount())
+        Assert.Equal(1, GetProductPriceDataSet().Tables(0).Rows.Count)
+        Assert.Equal(9D, GetProductPrice(GetProductIDFromProductCode("OLDP"), 1))
+    End Sub
+
+    <Fact>
     Public Sub OnlineUpdateImportsNewerServerFilesOnce()
         StartWebService()
         Assert.True(CheckForCustomerUpdates())

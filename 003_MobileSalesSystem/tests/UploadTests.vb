@@ -2,6 +2,7 @@ Imports System.Diagnostics
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Text
+Imports System.Windows.Forms
 
 ''' <summary>
 ''' A finalized sale uploaded through clsUploadHandler to aiosmtpd on a free loopback port.
@@ -88,6 +89,67 @@ Public Class UploadTests
         Assert.False(tskSecond.Result)
         Assert.Equal(strFirstError, objUploader.LastError)
         Assert.Equal("Sending sale " & m_lngSaleID, m_lstStatus(m_lstStatus.Count - 2))
+    End Sub
+
+    ' A sale finished on the main screen (Resume, Finalize, Yes) while the timer's upload still waits
+    ' on a mail server that takes the connection and never answers: no second upload starts.
+    <Fact>
+    Public Sub FinishingASaleWhileAnUploadRunsStartsNoSecondUpload()
+        CreateCustomer("C1", "First Customer", 1)
+        Dim lngSecondID As Long = CreateNewSale("C1", "Default", "R1")
+        AddSaleLine(lngSecondID, "P2", 1, 4D)
+        g_dUpdateLastCheck = Now
+        Dim tlServer As New TcpListener(IPAddress.Loopback, g_intSmtpPort)
+        Dim tcClient As TcpClient = Nothing
+        Dim intUploads As Integer = 0, intStep As Integer = 0
+        Dim frm As New frmMain
+        AddHandler frm.lblStatus.TextChanged, Sub() If frm.lblStatus.Text = "Connecting..." Then intUploads += 1
+        Dim tmrUser As New Timer With {.Interval = 100}
+        AddHandler tmrUser.Tick, Sub()
+                                     Dim frmTop As Form = Application.OpenForms(Application.OpenForms.Count - 1)
+                                     If intStep = 0 AndAlso TypeOf frmTop Is frmSelectIncompleteSale Then
+                                         intStep = 1
+                                         CType(frmTop, frmSelectIncompleteSale).dgCustomer.CurrentCell = New DataGridCell(0, 1)
+                                         frmTop.BeginInvoke(New MethodInvoker(AddressOf CType(frmTop, frmSelectIncompleteSale).btnSelect.PerformClick))
+                                     ElseIf intStep = 1 AndAlso TypeOf frmTop Is frmEditSale Then
+                                         intStep = 2
+                                         frmTop.BeginInvoke(New MethodInvoker(AddressOf CType(frmTop, frmEditSale).btnFinalize.PerformClick))
+                                     ElseIf intStep = 2 AndAlso Not TypeOf frmTop Is frmEditSale Then
+                                         intStep = 3
+                                         frmTop.DialogResult = DialogResult.Yes
+                                     End If
+                                 End Sub
+        Dim Pump = Sub(intSeconds As Integer, fnDone As Func(Of Boolean))
+                       Dim dtEnd As Date = Now.AddSeconds(intSeconds)
+                       While Not fnDone() AndAlso Now < dtEnd
+                           Application.DoEvents()
+                           Threading.Thread.Sleep(10)
+                       End While
+                   End Sub
+        tlServer.Start()
+        Try
+            frm.Show()
+            ' Under Mono the timer started with the form (before its window) may not tick: start it again.
+            frm.timUploadUpdateTimer.Enabled = False : frm.timUploadUpdateTimer.Enabled = True
+            Pump(20, Function() tlServer.Pending())
+            Assert.True(tlServer.Pending())
+            tcClient = tlServer.AcceptTcpClient()
+            tmrUser.Start()
+            frm.btnResumeSale.PerformClick()
+            tmrUser.Dispose()
+            Pump(3, Function() False)
+        Finally
+            ' The upload fails once its connection closes, shows the error for 5 s and ends with the
+            ' timer back at a minute.
+            If tcClient IsNot Nothing Then tcClient.Close()
+            tlServer.Stop()
+            Pump(30, Function() frm.timUploadUpdateTimer.Interval = 60000)
+            frm.Dispose()
+        End Try
+
+        Assert.Equal(3, intStep)
+        Assert.Equal(1, intUploads)
+        Assert.Equal(New List(Of Long) From {m_lngSaleID, lngSecondID}, QuerySalesNeedUpload())
     End Sub
 
 End Class

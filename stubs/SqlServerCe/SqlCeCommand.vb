@@ -13,6 +13,11 @@ Public Class SqlCeCommand
 
     Public Property Connection() As SqlCeConnection
 
+    ''' <summary>
+    ''' Kept only: SQLite runs the command in its connection's open transaction.
+    ''' </summary>
+    Public Property Transaction() As SqlCeTransaction
+
     Public Sub New()
     End Sub
 

@@ -1,5 +1,6 @@
-' Stand-in for SQL Server Compact's SqlCeConnection, which does not run here: the .sdf file named
-' by "Data Source" is opened as a SQLite database through Mono.Data.Sqlite (created when missing).
+' Stand-in for SQL Server Compact's SqlCeConnection and SqlCeTransaction, which do not run here:
+' the .sdf file named by "Data Source" is opened as a SQLite database through Mono.Data.Sqlite
+' (created when missing).
 Imports System.IO
 
 Public Class SqlCeConnection
@@ -24,12 +25,33 @@ Public Class SqlCeConnection
         SqliteDo(AddressOf m_conSqlite.Open)
     End Sub
 
+    ''' <summary>
+    ''' SQLite runs every command of the connection in its open transaction; closing the connection
+    ''' before Commit rolls the transaction back.
+    ''' </summary>
+    Public Function BeginTransaction() As SqlCeTransaction
+        Return New SqlCeTransaction(SqliteCall(AddressOf m_conSqlite.BeginTransaction))
+    End Function
+
     Public Sub Close()
         m_conSqlite.Close()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         m_conSqlite.Dispose()
+    End Sub
+
+End Class
+
+Public Class SqlCeTransaction
+    Private ReadOnly m_trnSqlite As SqliteTransaction
+
+    Friend Sub New(ByVal trnSqlite As SqliteTransaction)
+        m_trnSqlite = trnSqlite
+    End Sub
+
+    Public Sub Commit()
+        SqliteDo(AddressOf m_trnSqlite.Commit)
     End Sub
 
 End Class

@@ -1,6 +1,7 @@
 ' Stand-in for SQL Server Compact's updatable result sets (SqlCeResultSet, SqlCeUpdatableRecord,
 ' ResultSetOptions, DbInsertOptions) over SQLite: a record is inserted into the table the SELECT
-' names, and the result set then stands on the inserted row, read back by its rowid.
+' names; with PositionOnInsertedRow the result set then stands on the inserted row, read back by
+' its rowid, otherwise it keeps its position (none, when it was just opened).
 Imports System.Text.RegularExpressions
 
 <Flags()> _
@@ -11,6 +12,7 @@ End Enum
 
 Public Enum DbInsertOptions
     KeepCurrentPosition = 1
+    PositionOnInsertedRow = 2
 End Enum
 
 Public Class SqlCeResultSet
@@ -56,6 +58,7 @@ Public Class SqlCeResultSet
             cmdInsert.CommandText = "INSERT INTO [" & m_strTable & "] (" & String.Join(", ", lstColumns) & ") VALUES (" & String.Join(", ", lstValues) & "); " & _
                 "SELECT * FROM [" & m_strTable & "] WHERE rowid = last_insert_rowid()"
             Using rdrInserted As SqliteDataReader = SqliteCall(AddressOf cmdInsert.ExecuteReader)
+                If dioOptions <> DbInsertOptions.PositionOnInsertedRow Then Exit Sub
                 rdrInserted.Read()
                 m_aobjCurrentRow = New Object(rdrInserted.FieldCount - 1) {}
                 rdrInserted.GetValues(m_aobjCurrentRow)
