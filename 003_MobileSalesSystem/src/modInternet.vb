@@ -101,17 +101,25 @@ Module modInternet
 		' Creates the local output file (overwrite any file existing)
 		fsLocal = New System.IO.FileStream(strSaveAs, System.IO.FileMode.Create, System.IO.FileAccess.Write)
 
-		' Get the response stream
-		hrpDownload = CType(hrqDownload.GetResponse, System.Net.HttpWebResponse)
-		stRemote = hrpDownload.GetResponseStream
+		Try
+			' Get the response stream
+			hrpDownload = CType(hrqDownload.GetResponse, System.Net.HttpWebResponse)
+			stRemote = hrpDownload.GetResponseStream
 
-		' Read the remote file in blocks and write them to the locale file
-		Do
-			' Read returns 0 only at the end of the stream. The final zero-length write does
-			' nothing and ends the loop.
-			iByteCount = stRemote.Read(aBuffer, 0, aBuffer.Length)
-			fsLocal.Write(aBuffer, 0, iByteCount)
-		Loop While (iByteCount <> 0)
+			' Read the remote file in blocks and write them to the locale file
+			Do
+				' Read returns 0 only at the end of the stream. The final zero-length write does
+				' nothing and ends the loop.
+				iByteCount = stRemote.Read(aBuffer, 0, aBuffer.Length)
+				fsLocal.Write(aBuffer, 0, iByteCount)
+			Loop While (iByteCount <> 0)
+		Catch
+			' A failed download leaves no open or truncated local file
+			fsLocal.Close()
+			System.IO.File.Delete(strSaveAs)
+			If hrpDownload IsNot Nothing Then hrpDownload.Close()
+			Throw
+		End Try
 
 		' Close the file stream
 		fsLocal.Close()
