@@ -440,10 +440,7 @@ Public Class frmUpdateProgress
         ' closes the connection uncommitted, which rolls the delete back.
         sqlcTransaction = sqlcConn.BeginTransaction()
         Try
-            sqlcCommand = New Data.SqlServerCe.SqlCeCommand("DELETE FROM [Customer]", sqlcConn)
-            sqlcCommand.Transaction = sqlcTransaction
-            sqlcCommand.ExecuteNonQuery()
-            sqlcCommand.Dispose()
+            DeleteAllCustomers(sqlcConn, sqlcTransaction)
 
             SetStatus("Importing customers...")
 
@@ -523,15 +520,8 @@ Public Class frmUpdateProgress
         ' the new ones are inserted, so a failed row or a cancel keeps them.
         sqlcTransaction = sqlcConn.BeginTransaction()
         Try
-            sqlcCommand = New Data.SqlServerCe.SqlCeCommand("DELETE FROM [ProductPrice]", sqlcConn)
-            sqlcCommand.Transaction = sqlcTransaction
-            sqlcCommand.ExecuteNonQuery()
-            sqlcCommand.Dispose()
-
-            sqlcCommand = New Data.SqlServerCe.SqlCeCommand("DELETE FROM [Product]", sqlcConn)
-            sqlcCommand.Transaction = sqlcTransaction
-            sqlcCommand.ExecuteNonQuery()
-            sqlcCommand.Dispose()
+            DeleteAllProductPrices(sqlcConn, sqlcTransaction)
+            DeleteAllProducts(sqlcConn, sqlcTransaction)
 
             SetStatus("Importing products...")
 

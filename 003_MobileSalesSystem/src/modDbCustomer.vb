@@ -217,12 +217,13 @@ Module modDbCustomer
     End Sub
 
     ''' <summary>
-    ''' Delete all Customer records from the user's database
+    ''' Delete all Customer records from the user's database, in the caller's transaction on its
+    ''' connection
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub DeleteAllCustomers()
+    Public Sub DeleteAllCustomers(ByRef conn As SqlCeConnection, ByVal trans As SqlCeTransaction)
         Dim strSQL As String = "DELETE FROM [Customer]"
-        SQLCEExecuteSQLStatement(strSQL)
+        SQLCEExecuteCommand(New SqlCeCommand(strSQL) With {.Transaction = trans}, conn)
     End Sub
 
 

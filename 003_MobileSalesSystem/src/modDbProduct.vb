@@ -428,14 +428,15 @@ Module modDbProduct
 
     ''' <summary>
     ''' This leaves every ProductPrice row in place. DELETE does not reset the IDENTITY counter, so
-    ''' new products keep numbering after the last ProductID used.
+    ''' new products keep numbering after the last ProductID used. It runs in the caller's transaction
+    ''' on its connection.
     ''' </summary>
-    Public Sub DeleteAllProducts()
+    Public Sub DeleteAllProducts(ByRef conn As SqlCeConnection, ByVal trans As SqlCeTransaction)
         ' == SQL ==
         Dim strSQL As String = "DELETE FROM [Product]"
 
         ' == EXECUTE COMMAND ==
-        SQLCEExecuteSQLStatement(strSQL)
+        SQLCEExecuteCommand(New SqlCeCommand(strSQL) With {.Transaction = trans}, conn)
 
     End Sub
 

@@ -276,14 +276,14 @@ Module modDbProductPrice
 
     ''' <summary>
     ''' DELETE does not reset the IDENTITY counter, so new rows keep numbering after the last
-    ''' ProductPriceID used.
+    ''' ProductPriceID used. It runs in the caller's transaction on its connection.
     ''' </summary>
-    Public Sub DeleteAllProductPrices()
+    Public Sub DeleteAllProductPrices(ByRef conn As SqlCeConnection, ByVal trans As SqlCeTransaction)
         ' == SQL ==
         Dim strSQL As String = "DELETE FROM [ProductPrice]"
 
         ' == EXECUTE COMMAND ==
-        SQLCEExecuteSQLStatement(strSQL)
+        SQLCEExecuteCommand(New SqlCeCommand(strSQL) With {.Transaction = trans}, conn)
 
     End Sub
 
