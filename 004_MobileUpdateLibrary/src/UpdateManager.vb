@@ -72,12 +72,12 @@ Public Class UpdateManager
     End Sub
     Private Sub ParseXmlDocument(xdUpdateXml As XmlDocument)
         Dim xeElement As XmlElement
-        Dim ueQueueEntry As UpdateSoftwareEntry
+        Dim uesEntry As UpdateSoftwareEntry
         m_dicUpdateSoftware.Clear()
         For Each xeElement In xdUpdateXml.DocumentElement
             If xeElement.Name = "software" Then
-                ueQueueEntry = New UpdateSoftwareEntry(xeElement)
-                m_dicUpdateSoftware.Add(ueQueueEntry.SoftwareName, ueQueueEntry)
+                uesEntry = New UpdateSoftwareEntry(xeElement)
+                m_dicUpdateSoftware.Add(uesEntry.SoftwareName, uesEntry)
             End If
         Next
     End Sub
@@ -91,14 +91,14 @@ Public NotInheritable Class UpdateSoftwareEntry
     End Sub
     Friend Sub New(xeSoftwareEntry As XmlElement)
         Dim xeElement As XmlElement
-        Dim uvQueueEntry As UpdateVersionEntry
+        Dim uveEntry As UpdateVersionEntry
         m_strSoftwareName = xeSoftwareEntry("name").InnerText
         m_vLatestVersion = New Version(xeSoftwareEntry("latestversion").InnerText)
 
         For Each xeElement In xeSoftwareEntry("versions")
             If xeElement.Name = "version" Then
-                uvQueueEntry = New UpdateVersionEntry(xeElement)
-                m_dicUpdateVersions.Add(uvQueueEntry.Version, uvQueueEntry)
+                uveEntry = New UpdateVersionEntry(xeElement)
+                m_dicUpdateVersions.Add(uveEntry.Version, uveEntry)
             End If
         Next
     End Sub
