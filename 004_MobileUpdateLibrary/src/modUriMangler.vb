@@ -58,20 +58,20 @@ Friend Module modUriMangler
     End Function
 
     Private Function CombineParameters(strParams1 As String, strParams2 As String) As String
-        Dim astrParams1 As Generic.List(Of KeyValuePair(Of String, String))
-        Dim astrParams2 As Generic.List(Of KeyValuePair(Of String, String))
+        Dim lstParams1 As Generic.List(Of KeyValuePair(Of String, String))
+        Dim lstParams2 As Generic.List(Of KeyValuePair(Of String, String))
         Dim lstCombinedParameters As Generic.List(Of KeyValuePair(Of String, String))
         Dim lstCombinedOutput As Generic.List(Of String)
         Dim kvpParam As KeyValuePair(Of String, String)
         Dim kvpPreviousParam As KeyValuePair(Of String, String)
         Dim strResult As String
 
-        astrParams1 = ParseParameteres(strParams1)
-        astrParams2 = ParseParameteres(strParams2)
+        lstParams1 = ParseParameteres(strParams1)
+        lstParams2 = ParseParameteres(strParams2)
         lstCombinedParameters = New Generic.List(Of KeyValuePair(Of String, String))
         lstCombinedOutput = New Generic.List(Of String)
 
-        For Each kvpParam In astrParams1
+        For Each kvpParam In lstParams1
             If kvpParam.Key.Length > 0 Then
                 For Each kvpPreviousParam In lstCombinedParameters.ToArray
                     If kvpPreviousParam.Key = kvpParam.Key Then
@@ -86,7 +86,7 @@ Friend Module modUriMangler
             End If
         Next kvpParam
 
-        For Each kvpParam In astrParams2
+        For Each kvpParam In lstParams2
             If kvpParam.Key.Length > 0 Then
                 For Each kvpPreviousParam In lstCombinedParameters.ToArray
                     If kvpPreviousParam.Key = kvpParam.Key Then
