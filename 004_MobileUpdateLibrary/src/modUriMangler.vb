@@ -64,7 +64,6 @@ Friend Module modUriMangler
         Dim lstCombinedOutput As Generic.List(Of String)
         Dim kvpParam As KeyValuePair(Of String, String)
         Dim kvpPreviousParam As KeyValuePair(Of String, String)
-        Dim strResult As String
 
         lstParams1 = ParseParameteres(strParams1)
         lstParams2 = ParseParameteres(strParams2)
@@ -109,7 +108,6 @@ Friend Module modUriMangler
             End If
         Next kvpParam
 
-        strResult = String.Join("&", lstCombinedOutput.ToArray)
-        Return strResult
+        Return String.Join("&", lstCombinedOutput.ToArray)
     End Function
 End Module
