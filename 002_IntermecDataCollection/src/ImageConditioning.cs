@@ -829,10 +829,10 @@ namespace Intermec.DataCollection
         /// <summary>
         /// Function to get Image Conditioning firmware version.
         /// </summary>
-        /// <param name="num1">Receives the major version number.</param>
-        /// <param name="num2">Receives the minor version number.</param>
+        /// <param name="major">Receives the major version number.</param>
+        /// <param name="minor">Receives the minor version number.</param>
         /// <returns>bool</returns>
-        public bool ImageConditioningVersion(ref int num1, ref int num2)
+        public bool ImageConditioningVersion(ref int major, ref int minor)
         {
             bool retVal = false;
             int commandSize = 2;
@@ -846,8 +846,8 @@ namespace Intermec.DataCollection
             retVal = GetImageConditioningStatus(command, commandSize, retBuffer, ref retBufferSize);
             if (retVal)
             {
-                num1 = retBuffer[2];
-                num2 = retBuffer[3];
+                major = retBuffer[2];
+                minor = retBuffer[3];
             }
             else
             {
@@ -862,9 +862,9 @@ namespace Intermec.DataCollection
         /// <returns>Boolean</returns>
         public Boolean ImageConditioningAvailable()
         {
-            int num1 = 0;
-            int num2 = 0;
-            return ImageConditioningVersion(ref num1, ref num2);
+            int major = 0;
+            int minor = 0;
+            return ImageConditioningVersion(ref major, ref minor);
         }
 
         #endregion

@@ -164,7 +164,7 @@ namespace Intermec.DataCollection
         /// <summary>
         /// Get the version number of the Image Conditioning algorithm library on this device.
         /// </summary>
-        bool GetImageConditioningVersion(ref int num1, ref int num2)
+        bool GetImageConditioningVersion(ref int major, ref int minor)
         {
 			bool retVal = false;
             int BuffSize = 2;
@@ -178,8 +178,8 @@ namespace Intermec.DataCollection
             retVal = GetImageConditioningStatus(rgbCmdBuff, BuffSize, retBuffer, ref iRetBufferSize);
             if (retVal == true)
             {
-                num1 = retBuffer[2];
-                num2 = retBuffer[3];
+                major = retBuffer[2];
+                minor = retBuffer[3];
             }
             return retVal;
         }
