@@ -743,7 +743,7 @@ namespace Intermec.DataCollection
             // Reserved priority 
             int iCounter = RESERVED_LEADING_INDEX + 2;
 
-            while (iCounter < 3 + ImageSettingCommand[RESERVED_LEADING_INDEX])
+            while (iCounter < RESERVED_LEADING_INDEX + ImageSettingCommand[RESERVED_LEADING_INDEX])
             {
                 switch (ImageSettingCommand[iCounter])
                 {
