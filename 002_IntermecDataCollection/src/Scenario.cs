@@ -128,7 +128,7 @@ public class scenario
 		{
 			Index = Idx;
 
-			int iMode = (int)0;
+			int iMode = 0;
 			int iBcId = 0;
 			int FocusCheck = 0;
 			int ImageRatio = 0;
@@ -365,7 +365,7 @@ public class scenario
 			{
 				if (value != _BarcodeLength)
 				{
-					TestValues((int)value, 0, 65535, "BarcodeLength");
+					TestValues(value, 0, 65535, "BarcodeLength");
 					_BarcodeLength = value;
 					DirtyBarcodeLength = true;
 				}
@@ -408,7 +408,7 @@ public class scenario
 			{
 				if (value != _BarcodeWidth)
 				{
-					TestValues((int)value, 0, 65535, "BarcodeWidth");
+					TestValues(value, 0, 65535, "BarcodeWidth");
 					_BarcodeWidth = value;
 					DirtyBarcodeWidth = true;
 				}
@@ -427,7 +427,7 @@ public class scenario
 			{
 				if (value != _BarcodeHeight)
 				{
-					TestValues((int)value, 0, 65535, "BarcodeHeight");
+					TestValues(value, 0, 65535, "BarcodeHeight");
 					_BarcodeHeight = value;
 					DirtyBarcodeHeight = true;
 				}
@@ -446,7 +446,7 @@ public class scenario
 			{
 				if (value != _HorizontalOffset)
 				{
-					TestValues((int)value, -32767, 32767, "HorizontalOffset");
+					TestValues(value, -32767, 32767, "HorizontalOffset");
 					_HorizontalOffset = value;
 					DirtyHorizontalOffset = true;
 				}
@@ -465,7 +465,7 @@ public class scenario
 			{
 				if (value != _VerticalOffset)
 				{
-					TestValues((int)value, -32767, 32767, "VerticalOffset");
+					TestValues(value, -32767, 32767, "VerticalOffset");
 					_VerticalOffset = value;
 					DirtyVerticalOffset = true;
 				}
@@ -485,7 +485,7 @@ public class scenario
 			{
 				if (value != _AreaWidth)
 				{
-					TestValues((int)value, 0, 65535, "AreaWidth");
+					TestValues(value, 0, 65535, "AreaWidth");
 					_AreaWidth = value;
 					DirtyAreaWidth = true;
 				}
@@ -506,7 +506,7 @@ public class scenario
 			{
 				if (value != _AreaHeight)
 				{
-					TestValues((int)value, 0, 65535, "AreaHeight");
+					TestValues(value, 0, 65535, "AreaHeight");
 					_AreaHeight = value;
 					DirtyAreaHeight = true;
 				}
@@ -564,7 +564,7 @@ public class scenario
 			{
 				if (value != _ImageRatioCheck)
 				{
-					TestValues((int)value, 0, 100, "ImageRatioCheck");
+					TestValues(value, 0, 100, "ImageRatioCheck");
 					_ImageRatioCheck = value;
 					DirtyImageRatioCheck = true;
 				}
@@ -715,7 +715,7 @@ public class scenario
 				if (value != _Filtering)
 				{
 					TestValues((int)value, 0, 255, "Filtering");
-					_Filtering = (byte)value;
+					_Filtering = value;
 					DirtyFiltering = true;
 				}
 			}
@@ -732,7 +732,7 @@ public class scenario
 		{
 			set
 			{
-				TestValues((int)value.Length, 0, 100, "Filename");
+				TestValues(value.Length, 0, 100, "Filename");
 				string strOriginalFileName = value;
 				if (true == isInvalidFileName(strOriginalFileName))
 				{
@@ -763,10 +763,8 @@ public class scenario
 
 		private bool isInvalidFileName(string FileName)
 		{
-			string strOutput = "";
 			char[] strChfromSource = { '/', '?', ':', '*', '<', '>', '|', '\"' }; //the characters are located in Windows ITCIMAGER.DLL, should be the same for all platforms
-			strOutput = FileName;
-			return !(-1 == strOutput.IndexOfAny(strChfromSource, 0));
+			return !(-1 == FileName.IndexOfAny(strChfromSource, 0));
 		}
 		/// <summary>
 		/// Specifies how to save the file
@@ -963,11 +961,10 @@ public class scenario
 			if (value < min || value > max)
 			{
 				string valueString = value.ToString();
-				string PName = PropertieName;
 				string minString = min.ToString();
 				string maxString = max.ToString();
 
-				throw new System.ArgumentException("Invalid Input Exception - Property Name: " + PName + ", allowed value: " + minString + " - " + maxString + ", current Value: " + valueString);
+				throw new System.ArgumentException("Invalid Input Exception - Property Name: " + PropertieName + ", allowed value: " + minString + " - " + maxString + ", current Value: " + valueString);
 			}
 
 		}
