@@ -194,7 +194,7 @@ namespace Intermec.DataCollection {
 
             _InstanceHandle = 0;
             int rc = ITCIMAGER_Open();
-            if (rc == 0) // rc == 0
+            if (rc == SUCCESS)
             {
                 ImageOpenSuccess = true;
                 numberOfInstance++;

@@ -305,21 +305,21 @@ namespace Intermec.DataCollection
 
         private void ReadSigCap2Data()
         {
-            int classtype = 0;
+            int msgType = 0;
             int wParam = 0;
             int lParam = 0;
             int lResult = 0;
 
             while (true)
             {
-                lResult = ITCIMAGER_GetMessage(this._InstanceHandle, ref classtype, ref wParam, ref lParam);
+                lResult = ITCIMAGER_GetMessage(this._InstanceHandle, ref msgType, ref wParam, ref lParam);
 
-                if (lResult != 0)
+                if (lResult != SUCCESS)
                 {
                     return;
                 }
 
-                switch ((SignatureCapture.MessageCodeType)classtype)
+                switch ((SignatureCapture.MessageCodeType)msgType)
                 {
                     case SignatureCapture.MessageCodeType.SIGCAP_EVENT_TOGGLE:
                         if (this.Capture != null)
