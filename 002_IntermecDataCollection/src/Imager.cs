@@ -1555,8 +1555,8 @@ namespace Intermec.DataCollection
                     throw new System.NullReferenceException();
                 }
 
-                bool value = ITCGetLightGoal(ref _LightGoal);
-                if (value == false)
+                bool result = ITCGetLightGoal(ref _LightGoal);
+                if (result == false)
                 {
                     throw new ImagerException(-7, "Failed on get LightGoal.");
                 }
@@ -1614,8 +1614,8 @@ namespace Intermec.DataCollection
                     throw new System.NullReferenceException();
                 }
 
-                bool value = ITCGetIllumLevel(ref _IllumLevel);
-                if (value == false)
+                bool result = ITCGetIllumLevel(ref _IllumLevel);
+                if (result == false)
                 {
                     throw new ImagerException(-7, "Failed on get IllumLevel.");
                 }
