@@ -332,7 +332,7 @@ namespace Intermec.DataCollection {
                                     // If not null then use it
                                     if ((object)this.docArgs == null)
                                     {
-                                        this.docArgs = new DocumentCaptureEventArgs(docLocation.ToString(), false);
+                                        this.docArgs = new DocumentCaptureEventArgs(docLocation, false);
                                     }
                                     try
                                     {
