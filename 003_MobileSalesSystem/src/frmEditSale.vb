@@ -151,14 +151,14 @@ Public Class frmEditSale
         ipKeyboard.Enabled = False
     End Sub
     '------------------------------------------------------------------------------------
-    ' dgCustomer_CurrentCellChanged
+    ' dgSale_CurrentCellChanged
     '------------------------------------------------------------------------------------
     ' Purpose:
     '
     ' Marks currently selected sale line ID
     '
     '------------------------------------------------------------------------------------
-    Private Sub dgCustomer_CurrentCellChanged(ByVal sender As Object, ByVal e As EventArgs) Handles dgSale.CurrentCellChanged
+    Private Sub dgSale_CurrentCellChanged(ByVal sender As Object, ByVal e As EventArgs) Handles dgSale.CurrentCellChanged
         If dgSale.CurrentRowIndex >= 0 Then
             ' Column 0 is the SaleLineID column, kept at width 0 so it is never seen. Edit and
             ' Delete both act on the ID read here.
@@ -320,12 +320,10 @@ Public Class frmEditSale
     '
     '------------------------------------------------------------------------------------
     Private Sub AddItem()
-        ' Holds the unit price despite its name; it is passed as the last argument of
-        ' CreateSaleLine.
-        Dim dblQuantity As Decimal
+        Dim decUnitPrice As Decimal
         Dim intQuantity As Integer
         Try
-            dblQuantity = Decimal.Parse(txtProductPrice.Text)
+            decUnitPrice = Decimal.Parse(txtProductPrice.Text)
         Catch Ex As Exception
             ' Price is checked before quantity. On either failure the bad field is focused and no
             ' line is created.
@@ -348,7 +346,7 @@ Public Class frmEditSale
                                                     m_strSaleLineDescription, _
                                                     m_strSaleLineProductPackingQuantity, _
                                                     intQuantity, _
-                                                    dblQuantity)
+                                                    decUnitPrice)
         ' The stored sale total is recalculated after every insert, as it is after edits.
         Call ModBusinessLayer.RecalculateSaleTotal(g_lngCurrentSaleID)
         ' Clears and disables the entry fields, ready for the next product.
@@ -429,11 +427,11 @@ Public Class frmEditSale
             ' Tables(0) must exist or this throws.
             If dsProduct.Tables(0).Rows.Count = 1 Then
                 Dim drProduct As DataRow
-                Dim dblProductPrice As Decimal
+                Dim decProductPrice As Decimal
                 drProduct = dsProduct.Tables(0).Rows(0)
                 ' The price comes from the customer's price group, not from the product row. The
                 ' user may still overwrite it before adding.
-                dblProductPrice = ModBusinessLayer.GetProductPrice(CType(drProduct.Item("ProductID"), Long), g_intCurrentCustomerPriceGroup)
+                decProductPrice = ModBusinessLayer.GetProductPrice(CType(drProduct.Item("ProductID"), Long), g_intCurrentCustomerPriceGroup)
                 ' AddItem builds the new line from these fields, not from the labels on screen, so
                 ' they must be set whenever a single product is found.
                 m_strSaleLineProductCode = CType(drProduct.Item("ProductCode"), String)
@@ -441,7 +439,7 @@ Public Class frmEditSale
                 m_strSaleLineProductPackingQuantity = CType(drProduct.Item("ProductPackingQuantity"), String)
 
                 Me.txtProductCode.Text = CType(drProduct.Item("ProductCode"), String)
-                Me.txtProductPrice.Text = CType(dblProductPrice, String)
+                Me.txtProductPrice.Text = CType(decProductPrice, String)
                 Me.lblProductDescription.Text = CType(drProduct.Item("ProductDescription"), String)
                 Me.lblPackingQuantity.Text = CType("Q/pk: " & drProduct.Item("ProductPackingQuantity"), String)
 
@@ -494,15 +492,15 @@ Public Class frmEditSale
 
         'Show and select the current item
         If m_lngSaleLineID >= 0 Then
-            Dim intFoundID As Object
+            Dim objFoundID As Object
             ' Walks the grid rows reading column 0, the hidden SaleLineID, until it matches
             ' m_lngSaleLineID, reaches a Nothing cell or hits a NullReferenceException. An
             ' ArgumentOutOfRangeException is swallowed and the walk moves on to the next row.
             Do
                 Try
-                    intFoundID = dgSale(intPosition, 0)
-                    If intFoundID Is Nothing Then Exit Do
-                    If CType(intFoundID, Long) = m_lngSaleLineID Then Me.dgSale.CurrentRowIndex = intPosition : Exit Do
+                    objFoundID = dgSale(intPosition, 0)
+                    If objFoundID Is Nothing Then Exit Do
+                    If CType(objFoundID, Long) = m_lngSaleLineID Then Me.dgSale.CurrentRowIndex = intPosition : Exit Do
                 Catch ex As System.ArgumentOutOfRangeException
                 Catch ex As NullReferenceException
                     Exit Do
@@ -573,10 +571,10 @@ Public Class frmEditSale
     '
     '------------------------------------------------------------------------------------
     Private Sub SaveSaleLine(ByVal lngSaleLineID As Long)
-        Dim DblPayPoint As Decimal
+        Dim decUnitPrice As Decimal
         Dim intQuantity As Integer
         Try
-            DblPayPoint = Decimal.Parse(txtProductPrice.Text)
+            decUnitPrice = Decimal.Parse(txtProductPrice.Text)
         Catch Ex As Exception
             MessageBox.Show("Please enter a unit price.", "Data Missing")
             txtProductPrice.Focus()
@@ -595,7 +593,7 @@ Public Class frmEditSale
         ' recalculated only after both writes.
         Call ModDbSaleLine.SetSaleLineQuantity(lngSaleLineID, intQuantity)
 
-        Call ModDbSaleLine.SetSaleLineUnitPrice(lngSaleLineID, DblPayPoint)
+        Call ModDbSaleLine.SetSaleLineUnitPrice(lngSaleLineID, decUnitPrice)
 
         Call ModBusinessLayer.RecalculateSaleTotal(g_lngCurrentSaleID)
 
@@ -664,8 +662,7 @@ Public Class frmEditSale
         If m_blnEditingSale = False Then
             ' Scans are ignored while a line is being edited, so a scan cannot replace the product
             ' under edit. Every lookup result, including one with no rows, goes to SelectProduct.
-            Dim Data As DataSet = GetProductDataSetByProductBarcode(bre.strDataBuffer)
-            Call SelectProduct(Data)
+            Call SelectProduct(GetProductDataSetByProductBarcode(bre.strDataBuffer))
         End If
 
     End Sub
@@ -681,13 +678,13 @@ Public Class frmEditSale
         If m_blnEditingSale = False Then
             ' Any result other than DEC_SUCCESS is ignored without a sound.
             If e.ResultCode = HandHeldProducts.Embedded.Decoding.DecodeAssembly.ResultCodes.DEC_SUCCESS Then
-                Dim Data As DataSet = GetProductDataSetByProductBarcode(e.Message)
+                Dim dsProduct As DataSet = GetProductDataSetByProductBarcode(e.Message)
                 ' Only a result with rows plays the scan sound and reaches SelectProduct. Several
                 ' rows still reach it, and SelectProduct then shows "Not Found!".
-                If Data Is Nothing = False AndAlso Data.Tables.Count > 0 AndAlso Data.Tables(0).Rows.Count > 0 Then
+                If dsProduct Is Nothing = False AndAlso dsProduct.Tables.Count > 0 AndAlso dsProduct.Tables(0).Rows.Count > 0 Then
                     Call m_daHoneywellScanner.Sound.Play(Sound.SoundTypes.SND_SCAN, True)
 
-                    Call SelectProduct(Data)
+                    Call SelectProduct(dsProduct)
                 Else
                     Call m_daHoneywellScanner.Sound.Play(Sound.SoundTypes.SND_ERROR, True)
                 End If
