@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 Public Class frmSelectIncompleteSale
 
-    Private Sub frmSelectCustomer_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectIncompleteSale_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call modGeneral.SetCursorWait()
 
         ' ----- Populate the grid with the incomplete sales.
@@ -13,7 +13,7 @@ Public Class frmSelectIncompleteSale
 
     End Sub
 
-    Private Sub PopulateDG(ByVal dsCustomers As DataSet)
+    Private Sub PopulateDG(ByVal dsSales As DataSet)
 
         Try
 
@@ -21,10 +21,10 @@ Public Class frmSelectIncompleteSale
             ' from the previous list cannot be chosen.
             btnSelect.Enabled = False
 
-            If Not dsCustomers Is Nothing Then
+            If Not dsSales Is Nothing Then
                 ' ----- Set the grid with the sale data.
-                If Not dsCustomers.Tables(0) Is Nothing Then
-                    dgCustomer.DataSource = dsCustomers.Tables(0)
+                If Not dsSales.Tables(0) Is Nothing Then
+                    dgCustomer.DataSource = dsSales.Tables(0)
                 Else
                     Exit Sub
                 End If

@@ -15,7 +15,7 @@ Public Class frmSelectProduct
         ipKeyboard.Enabled = True
     End Sub
 
-    Private Sub txtCustomerCode_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtProductCode.LostFocus
+    Private Sub txtProductCode_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtProductCode.LostFocus
         ipKeyboard.Enabled = False
     End Sub
 
