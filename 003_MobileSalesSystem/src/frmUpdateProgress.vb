@@ -389,19 +389,19 @@ Public Class frmUpdateProgress
 
             'if there's a connection to use, proceed
             If blnConnected Then
-                Dim uGo As New MobileUpdateLibrary.UpdateManager(g_strSoftwareUpdateDownloadURI)
+                Dim objUpdateManager As New MobileUpdateLibrary.UpdateManager(g_strSoftwareUpdateDownloadURI)
 
                 SetStatus("Checking for update...")
-                uGo.RefreshUpdates()
+                objUpdateManager.RefreshUpdates()
 
                 SetStatus("Downloading update...")
-                uGo.GetSoftware("Valtatia Mobile Sales System").GetLatestVersion().Download()
+                objUpdateManager.GetSoftware("Valtatia Mobile Sales System").GetLatestVersion().Download()
 
                 'update config file
                 WriteConfigurationData()
 
                 SetStatus("Installing...")
-                uGo.GetSoftware("Valtatia Mobile Sales System").GetLatestVersion().Install()
+                objUpdateManager.GetSoftware("Valtatia Mobile Sales System").GetLatestVersion().Install()
 
             Else
                 'connection failed
@@ -492,14 +492,14 @@ Public Class frmUpdateProgress
 
         Dim sqlcCommand As New Data.SqlServerCe.SqlCeCommand, sqlcConn As Data.SqlServerCe.SqlCeConnection
         Dim sqlcProducts As Data.SqlServerCe.SqlCeResultSet = Nothing
-        Dim sqlcSizes As Data.SqlServerCe.SqlCeResultSet = Nothing
+        Dim sqlcPrices As Data.SqlServerCe.SqlCeResultSet = Nothing
         Dim sqlcTransaction As Data.SqlServerCe.SqlCeTransaction
 
         Dim drRow As DataRow
         Dim i, intMax As Integer, lngProductID As Long
 
         Dim sqlcProductsRecord As Data.SqlServerCe.SqlCeUpdatableRecord
-        Dim sqlcSizesRecord As Data.SqlServerCe.SqlCeUpdatableRecord
+        Dim sqlcPricesRecord As Data.SqlServerCe.SqlCeUpdatableRecord
 
 
         Dim intCount As Integer = 0
@@ -532,7 +532,7 @@ Public Class frmUpdateProgress
 
             sqlcCommand = New Data.SqlServerCe.SqlCeCommand("SELECT * FROM [ProductPrice]", sqlcConn)
             sqlcCommand.Transaction = sqlcTransaction
-            sqlcSizes = sqlcCommand.ExecuteResultSet(Data.SqlServerCe.ResultSetOptions.Updatable Or Data.SqlServerCe.ResultSetOptions.Scrollable)
+            sqlcPrices = sqlcCommand.ExecuteResultSet(Data.SqlServerCe.ResultSetOptions.Updatable Or Data.SqlServerCe.ResultSetOptions.Scrollable)
             sqlcCommand.Dispose()
 
             intMax = dsProducts.Tables(0).Rows.Count
@@ -562,13 +562,13 @@ Public Class frmUpdateProgress
                             Continue For
                         End If
 
-                        sqlcSizesRecord = sqlcSizes.CreateRecord()
+                        sqlcPricesRecord = sqlcPrices.CreateRecord()
 
-                        sqlcSizesRecord.SetInt32(1, lngProductID)
-                        sqlcSizesRecord.SetInt32(2, i + 1)
-                        sqlcSizesRecord.SetDecimal(3, .Item(strColumnNames(i)))
+                        sqlcPricesRecord.SetInt32(1, lngProductID)
+                        sqlcPricesRecord.SetInt32(2, i + 1)
+                        sqlcPricesRecord.SetDecimal(3, .Item(strColumnNames(i)))
 
-                        sqlcSizes.Insert(sqlcSizesRecord)
+                        sqlcPrices.Insert(sqlcPricesRecord)
                     Next
 
                     intCount += 1
@@ -577,7 +577,7 @@ Public Class frmUpdateProgress
 
             sqlcTransaction.Commit()
         Finally
-            If sqlcSizes IsNot Nothing Then sqlcSizes.Close()
+            If sqlcPrices IsNot Nothing Then sqlcPrices.Close()
             If sqlcProducts IsNot Nothing Then sqlcProducts.Close()
 
             SQLCEDisconnect(sqlcConn)
