@@ -69,41 +69,35 @@ Module modDbCustomer
     ''' <remarks></remarks>
     Public Function GetCustomerDataSet() As DataSet
         Dim strSQL As String = "SELECT CustomerCode, CustomerName, CustomerPriceGroup FROM [Customer]"
-        Dim dsResults As DataSet = modSqlCeFunctions.SQLCEReturnDataSet(strSQL)
-        Return dsResults
+        Return modSqlCeFunctions.SQLCEReturnDataSet(strSQL)
     End Function
     Public Function GetCustomerDataSet(ByVal intOffset As Integer, ByVal intLimit As Integer) As DataSet
         Dim strSQL As String = "SELECT CustomerCode, CustomerName, CustomerPriceGroup FROM [Customer]"
-        Dim dsResults As DataSet = modSqlCeFunctions.SQLCEReturnDataSet(strSQL, intOffset, intLimit)
-        Return dsResults
+        Return modSqlCeFunctions.SQLCEReturnDataSet(strSQL, intOffset, intLimit)
     End Function
     Public Function GetCustomerDataSetSearchCustomerCode(ByVal strCustomerCode As String) As DataSet
         Dim strSQL As String = "SELECT CustomerCode, CustomerName, CustomerPriceGroup FROM [Customer] WHERE CustomerCode LIKE '%' + @CustomerCode + '%'"
         Dim cmd As New SqlCeCommand(strSQL)
         cmd.Parameters.AddWithValue("@CustomerCode", strCustomerCode)
-        Dim dsResults As DataSet = modSqlCeFunctions.SQLCEReturnDataSet(cmd)
-        Return dsResults
+        Return modSqlCeFunctions.SQLCEReturnDataSet(cmd)
     End Function
     Public Function GetCustomerDataSetSearchCustomerCode(ByVal strCustomerCode As String, ByVal intOffset As Integer, ByVal intLimit As Integer) As DataSet
         Dim strSQL As String = "SELECT CustomerCode, CustomerName, CustomerPriceGroup FROM [Customer] WHERE CustomerCode LIKE '%' + @CustomerCode + '%'"
         Dim cmd As New SqlCeCommand(strSQL)
         cmd.Parameters.AddWithValue("@CustomerCode", strCustomerCode)
-        Dim dsResults As DataSet = modSqlCeFunctions.SQLCEReturnDataSet(cmd, intOffset, intLimit)
-        Return dsResults
+        Return modSqlCeFunctions.SQLCEReturnDataSet(cmd, intOffset, intLimit)
     End Function
     Public Function GetCustomerDataSetSearchCustomerName(ByVal strCustomerName As String) As DataSet
         Dim strSQL As String = "SELECT CustomerCode, CustomerName, CustomerPriceGroup FROM [Customer] WHERE CustomerName LIKE '%' + @CustomerName + '%'"
         Dim cmd As New SqlCeCommand(strSQL)
         cmd.Parameters.AddWithValue("@CustomerName", strCustomerName)
-        Dim dsResults As DataSet = modSqlCeFunctions.SQLCEReturnDataSet(cmd)
-        Return dsResults
+        Return modSqlCeFunctions.SQLCEReturnDataSet(cmd)
     End Function
     Public Function GetCustomerDataSetSearchCustomerName(ByVal strCustomerName As String, ByVal intOffset As Integer, ByVal intLimit As Integer) As DataSet
         Dim strSQL As String = "SELECT CustomerCode, CustomerName, CustomerPriceGroup FROM [Customer] WHERE CustomerName LIKE '%' + @CustomerName + '%'"
         Dim cmd As New SqlCeCommand(strSQL)
         cmd.Parameters.AddWithValue("@CustomerName", strCustomerName)
-        Dim dsResults As DataSet = modSqlCeFunctions.SQLCEReturnDataSet(cmd, intOffset, intLimit)
-        Return dsResults
+        Return modSqlCeFunctions.SQLCEReturnDataSet(cmd, intOffset, intLimit)
     End Function
 
     ''' <summary>
@@ -115,8 +109,7 @@ Module modDbCustomer
         Dim strSQL As String = "SELECT CustomerCode, CustomerName, CustomerPriceGroup FROM Customer WHERE CustomerCode = @CustomerCode"
         Dim sqlCmd As New SqlCeCommand(strSQL)
         sqlCmd.Parameters.AddWithValue("@CustomerCode", strCustomerCode)
-        Dim dsResults As DataSet = modSqlCeFunctions.SQLCEReturnDataSet(sqlCmd)
-        Return dsResults
+        Return modSqlCeFunctions.SQLCEReturnDataSet(sqlCmd)
     End Function
 
     ''' <summary>
