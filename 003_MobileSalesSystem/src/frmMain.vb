@@ -408,7 +408,7 @@ Public Class frmMain
         UpdateSendNowEnableState()
 
         'Reset the upload/update check time for quicker interval to 60 seconds
-        SetUploadUpdateTimerInterval(60000)
+        SetUploadUpdateTimerInterval(UPLOAD_CHECK_INTERVAL * 1000)
         ' Clearing this field is what lets the timer and Send Now start another worker, so it must
         ' stay the last step after the interval reset.
         m_tUploadUpdateThread = Nothing
