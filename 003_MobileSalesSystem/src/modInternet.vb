@@ -85,10 +85,10 @@ Module modInternet
 	' Download file from internet
 	Public Sub DownloadFile(ByVal uUri As Uri, ByVal strSaveAs As String)
 
-		Const THE_BUFFER_SIZE = 256
+		Const BUFFER_SIZE = 256
 
 		' VB declares the upper bound, so the buffer holds 257 bytes, all of which Read may fill.
-		Dim aBuffer(THE_BUFFER_SIZE) As Byte
+		Dim aBuffer(BUFFER_SIZE) As Byte
 		Dim iByteCount As Integer
 		Dim fsLocal As System.IO.FileStream = Nothing
 		Dim hrqDownload As System.Net.HttpWebRequest
