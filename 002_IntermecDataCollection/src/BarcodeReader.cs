@@ -747,11 +747,11 @@ namespace Intermec.DataCollection
             }
             if (BarcodeReadCanceled != null)
             {
-                int firstValue, secondValue;
-                ITCScanWrapper.GetCanceledDataValues(_comHandle, &firstValue, &secondValue);
+                int discardedBytes, discardedMessages;
+                ITCScanWrapper.GetCanceledDataValues(_comHandle, &discardedBytes, &discardedMessages);
                 if (bcCanArgs == null)
                 {
-                    bcCanArgs = new BarcodeReadCancelEventArgs(secondValue, firstValue);
+                    bcCanArgs = new BarcodeReadCancelEventArgs(discardedMessages, discardedBytes);
                 }
                 if (FormsCtrl == null)
                 {
@@ -770,15 +770,15 @@ namespace Intermec.DataCollection
 
         private unsafe void SendScanNotificationData(IntPtr NotifyPtr)
         {
-            int groupEvent, portState, deviceHandle, deviceInfo;
+            int groupEvent, portState, deviceHandle, portId;
             int deviceIndex = 0;
             Type deviceType = Type.GetType("Intermec.DataCollection.Device");
             Array newDevices;
             Device removedDevice = null;
-            StringBuilder firstText = new StringBuilder(BARCODE_SYMBOLOGY_CODE128_MASK);
-            StringBuilder secondText = new StringBuilder(BARCODE_SYMBOLOGY_CODE128_MASK);
-            StringBuilder thirdText = new StringBuilder(BARCODE_SYMBOLOGY_CODE128_MASK);
-            ITCScanWrapper.GetNotificationValues(NotifyPtr, &groupEvent, &portState, &deviceHandle, &deviceInfo, firstText, secondText, thirdText);
+            StringBuilder friendlyName = new StringBuilder(64);
+            StringBuilder deviceTypeName = new StringBuilder(64);
+            StringBuilder portName = new StringBuilder(64);
+            ITCScanWrapper.GetNotificationValues(NotifyPtr, &groupEvent, &portState, &deviceHandle, &portId, friendlyName, deviceTypeName, portName);
             deviceIndex = -1;
             switch (groupEvent)
             {
@@ -793,7 +793,7 @@ namespace Intermec.DataCollection
                             Array.Copy(Devices, 0, newDevices, 0, DeviceCount);
                         }
                         Devices = (Device[])newDevices;
-                        Devices[DeviceCount] = new Device(_comHandle, deviceHandle, deviceInfo, firstText.ToString(), secondText.ToString(), thirdText.ToString());
+                        Devices[DeviceCount] = new Device(_comHandle, deviceHandle, portId, friendlyName.ToString(), deviceTypeName.ToString(), portName.ToString());
                         deviceIndex = DeviceCount;
                         DeviceCount++;
                     }
