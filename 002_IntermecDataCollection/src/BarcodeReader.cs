@@ -406,8 +406,7 @@ namespace Intermec.DataCollection
                 int size = 255;
                 StringBuilder gridBuilder = new StringBuilder(size);
                 hr.hResult = ITCScanWrapper.ITCSCAN_GetScannerFilterGrid(_comHandle, gridBuilder, ref size);
-                string grid = gridBuilder.ToString();
-                return grid;
+                return gridBuilder.ToString();
             }
             set
             {
@@ -703,8 +702,7 @@ namespace Intermec.DataCollection
                 if (bcErrArgs == null)
                 {
                     string message;
-                    int errorCode = 0;
-                    errorCode = (int)ReadDataPtr;
+                    int errorCode = (int)ReadDataPtr;
                     if (errorCode == -1056702437)
                     {
                         message = "Can't process request, insufficient response buffer size";
