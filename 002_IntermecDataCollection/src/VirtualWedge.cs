@@ -24,13 +24,13 @@ namespace Intermec.DataCollection
                     // determine the cause of the exception
                     switch (_lasthResult)
                     {
-                        case (int) -5:
+                        case -5:
                             message = "Invalid DataGrid string";
                             break;
-                        case (int)-7: // INTERMEC_ITCWEDGE_MAX_DATAGRID_EXCEEDED
+                        case -7: // INTERMEC_ITCWEDGE_MAX_DATAGRID_EXCEEDED
                             message = "Exception, allow max 240 characters";
                             break;
-                        case (int) -1051852800:
+                        case -1051852800:
                             message = "Invalid scanner name";
                             break;
                         default:
@@ -175,7 +175,7 @@ namespace Intermec.DataCollection
         /// </summary>
         public string Preamble
         {
-            get { StringBuilder pPrecamble = new StringBuilder(128); hResult = ITCWedgeGetPreamble(this._device, pPrecamble); this._preamble = pPrecamble.ToString(); return _preamble; }
+            get { StringBuilder pPreamble = new StringBuilder(128); hResult = ITCWedgeGetPreamble(this._device, pPreamble); this._preamble = pPreamble.ToString(); return _preamble; }
             set {
                 this._preamble = value;
                 if (_preamble == null) {
