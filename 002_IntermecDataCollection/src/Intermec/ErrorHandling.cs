@@ -19,7 +19,7 @@ namespace Intermec
         public const int ITC_ERROR_SEVERITY = 3;
 
         /// <summary>Severity bit position. (value=30)</summary>
-        public const byte ITC_SEVERITY_BITPOS = (byte)30;
+        public const byte ITC_SEVERITY_BITPOS = 30;
 
         /// <summary>Severity position. (value=ITC_ERROR_SEVERITY)</summary>
         public const int ITC_SEVERITYVALUE_ERROR = unchecked((int)0xC0000000);
@@ -28,10 +28,10 @@ namespace Intermec
         public const int ITC_SEVERITYVALUE_WARN = unchecked((int)0x80000000);
 
         /// <summary>Informational event. (value=ITC_INFORMATIONAL_SEVERITY)</summary>
-        public const int ITC_SEVERITYVALUE_INFO = (int)(0x40000000 * ITC_INFORMATIONAL_SEVERITY);
+        public const int ITC_SEVERITYVALUE_INFO = 0x40000000 * ITC_INFORMATIONAL_SEVERITY;
 
         /// <summary>Success (value=ITC_SUCCESS_SEVERITY)</summary>
-        public const int ITC_SEVERITYVALUE_SUCCESS = (int)(0x40000000 * ITC_SUCCESS_SEVERITY);
+        public const int ITC_SEVERITYVALUE_SUCCESS = 0x40000000 * ITC_SUCCESS_SEVERITY;
 
         #endregion
 
