@@ -106,8 +106,7 @@ namespace Intermec.DataCollection
             get
             {
                 CheckSymbologyOptionsScannerName(this._scannerPort);
-                string scannerValue = GetConfigItem("Preamble", this._scannerPort);
-                return scannerValue;
+                return GetConfigItem("Preamble", this._scannerPort);
 
             }
             set
@@ -133,8 +132,7 @@ namespace Intermec.DataCollection
 	        get
             {
                 CheckSymbologyOptionsScannerName(this._scannerPort);
-				string scannerValue = GetConfigItem("Postamble", this._scannerPort);
-		        return scannerValue;
+				return GetConfigItem("Postamble", this._scannerPort);
             }
 	        set
 	        {
@@ -245,8 +243,7 @@ namespace Intermec.DataCollection
             get
             {
                 CheckSymbologyOptionsScannerName(this._scannerPort);
-                string scannerValue = GetConfigItem("BarcodeSeparator", this._scannerPort);
-                return scannerValue;
+                return GetConfigItem("BarcodeSeparator", this._scannerPort);
 
             }
             set
@@ -270,8 +267,7 @@ namespace Intermec.DataCollection
             get
             {
                 CheckSymbologyOptionsScannerName(this._scannerPort);
-                string scannerValue = GetConfigItem("CompleteMulticode", this._scannerPort);
-                return scannerValue;
+                return GetConfigItem("CompleteMulticode", this._scannerPort);
 
             }
             set
@@ -294,8 +290,7 @@ namespace Intermec.DataCollection
             get
             {
                 CheckSymbologyOptionsScannerName(this._scannerPort);
-                string scannerValue = GetConfigItem("IncompleteMulticode", this._scannerPort);
-                return scannerValue;
+                return GetConfigItem("IncompleteMulticode", this._scannerPort);
 
             }
             set
@@ -693,8 +688,7 @@ namespace Intermec.DataCollection
 	            get
                 {
                     CheckSymbologyOptionsScannerName(this._scannerPort);
-                    string scannerValue = GetConfigItem("Barcode1.Mask", this._scannerPort);
-		            return scannerValue;
+                    return GetConfigItem("Barcode1.Mask", this._scannerPort);
                 }
 	            set
 	            {
@@ -801,8 +795,7 @@ namespace Intermec.DataCollection
 	            get
                 {
                     CheckSymbologyOptionsScannerName(this._scannerPort);
-                    string scannerValue = GetConfigItem("Barcode2.Mask", this._scannerPort);
-		            return scannerValue;
+                    return GetConfigItem("Barcode2.Mask", this._scannerPort);
                 }
 	            set
 	            {
@@ -910,8 +903,7 @@ namespace Intermec.DataCollection
 	            get
                 {
                     CheckSymbologyOptionsScannerName(this._scannerPort);
-                    string scannerValue = GetConfigItem("Barcode3.Mask", this._scannerPort);
-		            return scannerValue;
+                    return GetConfigItem("Barcode3.Mask", this._scannerPort);
                 }
 	            set
 	            {
@@ -1018,8 +1010,7 @@ namespace Intermec.DataCollection
 	            get
                 {
                     CheckSymbologyOptionsScannerName(this._scannerPort);
-                    string scannerValue = GetConfigItem("Barcode4.Mask", this._scannerPort);
-		            return scannerValue;
+                    return GetConfigItem("Barcode4.Mask", this._scannerPort);
                 }
 	            set
 	            {
@@ -1126,8 +1117,7 @@ namespace Intermec.DataCollection
 	            get
                 {
                     CheckSymbologyOptionsScannerName(this._scannerPort);
-                    string scannerValue = GetConfigItem("Barcode5.Mask", this._scannerPort);
-		            return scannerValue;
+                    return GetConfigItem("Barcode5.Mask", this._scannerPort);
                 }
 	            set
 	            {
@@ -1234,8 +1224,7 @@ namespace Intermec.DataCollection
 	            get
                 {
                     CheckSymbologyOptionsScannerName(this._scannerPort);
-                    string scannerValue = GetConfigItem("Barcode6.Mask", this._scannerPort);
-		            return scannerValue;
+                    return GetConfigItem("Barcode6.Mask", this._scannerPort);
                 }
 	            set
 	            {
@@ -1342,8 +1331,7 @@ namespace Intermec.DataCollection
 	            get
                 {
                     CheckSymbologyOptionsScannerName(this._scannerPort);
-                    string scannerValue = GetConfigItem("Barcode7.Mask", this._scannerPort);
-		            return scannerValue;
+                    return GetConfigItem("Barcode7.Mask", this._scannerPort);
                 }
 	            set
 	            {
@@ -1450,8 +1438,7 @@ namespace Intermec.DataCollection
 	            get
                 {
                     CheckSymbologyOptionsScannerName(this._scannerPort);
-                    string scannerValue = GetConfigItem("Barcode8.Mask", this._scannerPort);
-		            return scannerValue;
+                    return GetConfigItem("Barcode8.Mask", this._scannerPort);
                 }
 	            set
 	            {
