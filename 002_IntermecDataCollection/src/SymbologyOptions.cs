@@ -168,10 +168,10 @@ namespace Intermec.DataCollection
 	        {
                 CheckSymbologyOptionsScannerName(this._scannerPort);
 
-                int barcodelength = Convert.ToInt32(value);
-		        if ( (barcodelength <= 2) && (barcodelength >= 0) )
+                int symbologyIdMode = Convert.ToInt32(value);
+		        if ( (symbologyIdMode <= 2) && (symbologyIdMode >= 0) )
 		        {
-                    SetConfigItem("GlobalSymbologyID=", barcodelength.ToString(), this._scannerPort);
+                    SetConfigItem("GlobalSymbologyID=", symbologyIdMode.ToString(), this._scannerPort);
 			        return;
 		        }
 		        CheckSymbologyOptionsSetOrGet(-20);
@@ -197,10 +197,10 @@ namespace Intermec.DataCollection
             {
                 CheckSymbologyOptionsScannerName(this._scannerPort);
 
-                int barcodelength = Convert.ToInt32(value);
-		        if ( (barcodelength <= 2) && (barcodelength >= 0) )
+                int multicodeMode = Convert.ToInt32(value);
+		        if ( (multicodeMode <= 2) && (multicodeMode >= 0) )
 		        {
-                    SetConfigItem("EnableMulticode=", barcodelength.ToString(), this._scannerPort);
+                    SetConfigItem("EnableMulticode=", multicodeMode.ToString(), this._scannerPort);
 			        return;
 		        }
 		        CheckSymbologyOptionsSetOrGet(-20);
@@ -250,8 +250,7 @@ namespace Intermec.DataCollection
             {
                 CheckSymbologyOptionsScannerName(this._scannerPort);
             //  Validate input value is within the 4 charaters
-                int seplen = value.Length;
-                if (seplen > 4)
+                if (value.Length > 4)
                 {					
                     CheckSymbologyOptionsSetOrGet(-20);
                     return;
@@ -327,10 +326,10 @@ namespace Intermec.DataCollection
             {
                 CheckSymbologyOptionsScannerName(this._scannerPort);
 
-                int barcodelength = Convert.ToInt32(value);
-		        if ( (barcodelength <= 1) && (barcodelength >= 0) )
+                int transmissionMode = Convert.ToInt32(value);
+		        if ( (transmissionMode <= 1) && (transmissionMode >= 0) )
 		        {
-                    SetConfigItem("IncompleteTransmission=", barcodelength.ToString(), this._scannerPort);
+                    SetConfigItem("IncompleteTransmission=", transmissionMode.ToString(), this._scannerPort);
 			        return;
 		        }
 		        CheckSymbologyOptionsSetOrGet(-20);
