@@ -45,7 +45,7 @@ namespace Intermec.DataCollection
                     int nUPC_EANCompMsgDecodeType = (int)value;
                     if (nUPC_EANCompMsgDecodeType > 2 || nUPC_EANCompMsgDecodeType < 0)
                     {
-                        CheckSymbologySetOrGet(-20);
+                        CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
                     } 
                     string UPC_EANCompMsgDecode = Convert.ToInt32(value).ToString();
                     SetConfigItem("UccComposite.UPC_EANCompMsgDecode=", UPC_EANCompMsgDecode, _scannerPort);
@@ -74,7 +74,7 @@ namespace Intermec.DataCollection
                     CheckSymbologyScannerName(_scannerPort);
                     if (value.Length> 4)
                     {
-                        CheckSymbologySetOrGet(-10);
+                        CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     SetConfigItem("UccComposite.UserDefinedSymbologyId=", value, _scannerPort);
 				}
@@ -238,7 +238,7 @@ namespace Intermec.DataCollection
                     int nUPC_EANCompMsgDecodeType = (int)value;
                     if (nUPC_EANCompMsgDecodeType > 2 || nUPC_EANCompMsgDecodeType < 0)
                     {
-                        CheckSymbologySetOrGet(-20);
+                        CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
                     } 
                     string UPC_EANCompMsgDecode = Convert.ToInt32(value).ToString();
                     SetConfigItem("UccComposite.UPC_EANCompMsgDecode=", UPC_EANCompMsgDecode, _scannerPort);
@@ -267,7 +267,7 @@ namespace Intermec.DataCollection
                     CheckSymbologyScannerName(_scannerPort);
                     if (value.Length> 4)
                     {
-                        CheckSymbologySetOrGet(-10);
+                        CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     SetConfigItem("UccComposite.UserDefinedSymbologyId=", value, _scannerPort);
 				}
@@ -295,7 +295,7 @@ namespace Intermec.DataCollection
                     CheckSymbologyScannerName(_scannerPort);
                     if (value.Length > 4)
                     {
-                        CheckSymbologySetOrGet(-10);
+                        CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     SetConfigItem("UccComposite.UserDefinedSymbologyIdC=", value, _scannerPort);
                 }
@@ -402,7 +402,7 @@ namespace Intermec.DataCollection
                     CheckSymbologyScannerName(_scannerPort);
                     if (value.Length> 4)
                     {
-                        CheckSymbologySetOrGet(-10);
+                        CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     SetConfigItem("Postnet.UserDefinedSymbologyId=", value, _scannerPort);
 				}
@@ -507,7 +507,7 @@ namespace Intermec.DataCollection
                     CheckSymbologyScannerName(_scannerPort);
                     if (value.Length> 4)
                     {
-                        CheckSymbologySetOrGet(-10);
+                        CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     SetConfigItem("Planet.UserDefinedSymbologyId=", value, _scannerPort);
 				}
@@ -608,7 +608,7 @@ namespace Intermec.DataCollection
                     CheckSymbologyScannerName(_scannerPort);
                     if (value.Length> 4)
                     {
-                        CheckSymbologySetOrGet(-10);
+                        CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     SetConfigItem("Bpo.UserDefinedSymbologyId=", value, _scannerPort);
 				}
@@ -685,7 +685,7 @@ namespace Intermec.DataCollection
                     CheckSymbologyScannerName(_scannerPort);
                     if (value.Length> 4)
                     {
-                        CheckSymbologySetOrGet(-10);
+                        CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     SetConfigItem("CanadaPost.UserDefinedSymbologyId=", value, _scannerPort);
 				}
@@ -761,7 +761,7 @@ namespace Intermec.DataCollection
                     CheckSymbologyScannerName(_scannerPort);
                     if (value.Length> 4)
                     {
-                        CheckSymbologySetOrGet(-10);
+                        CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     SetConfigItem("AustraliaPost.UserDefinedSymbologyId=", value, _scannerPort);
 				}
@@ -863,7 +863,7 @@ namespace Intermec.DataCollection
                     CheckSymbologyScannerName(_scannerPort);
                     if (value.Length> 4)
                     {
-                        CheckSymbologySetOrGet(-10);
+                        CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     SetConfigItem("JapanPost.UserDefinedSymbologyId=", value, _scannerPort);
 				}
@@ -942,7 +942,7 @@ namespace Intermec.DataCollection
                     CheckSymbologyScannerName(_scannerPort);
                     if (value.Length> 4)
                     {
-                        CheckSymbologySetOrGet(-10);
+                        CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     SetConfigItem("DutchPost.UserDefinedSymbologyId=", value, _scannerPort);
 				}
@@ -1044,7 +1044,7 @@ namespace Intermec.DataCollection
                     int nSAppendMode = (int)value;
                     if (nSAppendMode > 1 || nSAppendMode < 0)
                     {
-                        CheckSymbologySetOrGet(-20);
+                        CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
                     }
                     string SAppendMode = Convert.ToInt32(value).ToString();
                     SetConfigItem("Aztec.StructuredAppendMode=", SAppendMode, _scannerPort);
@@ -1074,7 +1074,7 @@ namespace Intermec.DataCollection
 					int nRunes = (int)value;
                     if(nRunes > 1 || nRunes < 0)
 					{ 
-						CheckSymbologySetOrGet(-20);
+						CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					} 
 					string Runes = Convert.ToInt32(value).ToString();
                     SetConfigItem("Aztec.Runes=", Runes, _scannerPort);
@@ -1102,7 +1102,7 @@ namespace Intermec.DataCollection
 					int nEAN128Emulation = (int)value;
                     if(nEAN128Emulation > 1 || nEAN128Emulation < 0)
 					{ 
-						CheckSymbologySetOrGet(-20);
+						CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					} 
 					string EAN128Emulation = Convert.ToInt32(value).ToString();
                     SetConfigItem("Aztec.EAN128Emulation=", EAN128Emulation, _scannerPort);
@@ -1130,7 +1130,7 @@ namespace Intermec.DataCollection
 					int nEAN128Emulation = (int)value;
                     if(nEAN128Emulation > 1 || nEAN128Emulation < 0)
 					{ 
-						CheckSymbologySetOrGet(-20);
+						CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					} 
 					string EAN128Emulation = Convert.ToInt32(value).ToString();
                     SetConfigItem("Aztec.EAN128Emulation=", EAN128Emulation, _scannerPort);
@@ -1156,7 +1156,7 @@ namespace Intermec.DataCollection
                     CheckSymbologyScannerName(_scannerPort);
                     if (value.Length> 4)
                     {
-                        CheckSymbologySetOrGet(-10);
+                        CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     SetConfigItem("Aztec.UserDefinedSymbologyId=", value, _scannerPort);
 				}
@@ -1261,7 +1261,7 @@ namespace Intermec.DataCollection
                     CheckSymbologyScannerName(_scannerPort);
 					if(value > 100 || value < 0)
 					{ 
-						CheckSymbologySetOrGet(-14);
+						CheckSymbologySetOrGet((int)ITCSCAN_ERROR.INVALIDVALUE);
 						return;
 					} 
 					int intValue = Convert.ToInt32(value);
@@ -1289,7 +1289,7 @@ namespace Intermec.DataCollection
                     CheckSymbologyScannerName(_scannerPort);
                     if (value.Length> 4)
                     {
-                        CheckSymbologySetOrGet(-10);
+                        CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     SetConfigItem("Tlc39.UserDefinedSymbologyId=", value, _scannerPort);
 				}
@@ -1366,7 +1366,7 @@ namespace Intermec.DataCollection
                     CheckSymbologyScannerName(_scannerPort);
                     if (value.Length> 4)
                     {
-                        CheckSymbologySetOrGet(-10);
+                        CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     SetConfigItem("SwedenPost.UserDefinedSymbologyId=", value, _scannerPort);
 				}
@@ -1445,7 +1445,7 @@ namespace Intermec.DataCollection
                     CheckSymbologyScannerName(_scannerPort);
                     if (value.Length> 4)
                     {
-                        CheckSymbologySetOrGet(-10);
+                        CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     SetConfigItem("Infomail.UserDefinedSymbologyId=", value, _scannerPort);
 				}

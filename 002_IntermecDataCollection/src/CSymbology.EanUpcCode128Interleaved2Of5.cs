@@ -238,7 +238,7 @@ namespace Intermec.DataCollection
 					int x = (int)value;
 					if(x > 2 || x < 0)     
 					{
-						CSymbology.CheckSymbologySetOrGet(-20);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int val = Convert.ToInt32(value);
@@ -286,7 +286,7 @@ namespace Intermec.DataCollection
 					
 					if(value.Length > 4)     //up to 4 characters in this field
 					{
-						CSymbology.CheckSymbologySetOrGet(-10);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
 					}
 					CSymbology.SetConfigItem("UPCEAN.UPCAUserDefinedSymId" + "=", 
 						value, _scannerPort);
@@ -347,7 +347,7 @@ namespace Intermec.DataCollection
 					int x = (int)value;
 					if(x > 2 || x < 0)     
 					{
-						CSymbology.CheckSymbologySetOrGet(-20);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int val = Convert.ToInt32(value);
@@ -395,7 +395,7 @@ namespace Intermec.DataCollection
 					
 					if(value.Length > 4)     //up to 4 characters in this field
 					{
-						CSymbology.CheckSymbologySetOrGet(-10);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
 					}
 					CSymbology.SetConfigItem("UPCEAN.UPCEUserDefinedSymId" + "=", 
 						value, _scannerPort);
@@ -458,7 +458,7 @@ namespace Intermec.DataCollection
 					int x = (int)value;
 					if(x > 2 || x < 0)     
 					{
-						CSymbology.CheckSymbologySetOrGet(-20);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int val = Convert.ToInt32(value);
@@ -506,7 +506,7 @@ namespace Intermec.DataCollection
 					
 					if(value.Length > 4)     //up to 4 characters in this field
 					{
-						CSymbology.CheckSymbologySetOrGet(-10);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
 					}
 					CSymbology.SetConfigItem("UPCEAN.Ean8UserDefinedSymId" + "=", 
 						value, _scannerPort);
@@ -569,7 +569,7 @@ namespace Intermec.DataCollection
 					int x = (int)value;
 					if(x > 2 || x < 0)     
 					{
-						CSymbology.CheckSymbologySetOrGet(-20);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int val = Convert.ToInt32(value);
@@ -617,7 +617,7 @@ namespace Intermec.DataCollection
 					
 					if(value.Length > 4)     //up to 4 characters in this field
 					{
-						CSymbology.CheckSymbologySetOrGet(-10);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
 					}
 					CSymbology.SetConfigItem("UPCEAN.Ean13UserDefinedSymId" + "=", 
 						value, _scannerPort);
@@ -1185,7 +1185,7 @@ namespace Intermec.DataCollection
 					int x = (int)value;
 					if(x > 2 || x < 0)     
 					{
-						CSymbology.CheckSymbologySetOrGet(-20);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int val = Convert.ToInt32(value);
@@ -1363,7 +1363,7 @@ namespace Intermec.DataCollection
 					int x = (int)value;
 					if(x > 1 || x < 0)     
 					{
-						CSymbology.CheckSymbologySetOrGet(-20);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int val = Convert.ToInt32(value);
@@ -1447,7 +1447,7 @@ namespace Intermec.DataCollection
 					int x = (int)value;
 					if(x > 2 || x < 0)     
 					{
-						CSymbology.CheckSymbologySetOrGet(-20);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int val = Convert.ToInt32(value);
@@ -1633,7 +1633,7 @@ namespace Intermec.DataCollection
 					int x = (int)value;
 					if(x > 2 || x < 0)     
 					{
-						CSymbology.CheckSymbologySetOrGet(-20);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int val = Convert.ToInt32(value);
@@ -1683,7 +1683,7 @@ namespace Intermec.DataCollection
 					//check the input
 					if(value > 255 || value < 0)
 					{
-						CSymbology.CheckSymbologySetOrGet(-12);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
 						return;
 					}
 
@@ -1734,7 +1734,7 @@ namespace Intermec.DataCollection
 					//check the input
 					if(value > 255 || value < 0)
 					{
-						CSymbology.CheckSymbologySetOrGet(-12);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
 						return;
 					}
 
@@ -1786,7 +1786,7 @@ namespace Intermec.DataCollection
 					//check the input
 					if(value > 255 || value < 0)
 					{
-						CSymbology.CheckSymbologySetOrGet(-12);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
 						return;
 					}
 
@@ -1853,7 +1853,7 @@ namespace Intermec.DataCollection
 					int x = (int)value;
 					if(x > 2 || x < 0)     
 					{
-						CSymbology.CheckSymbologySetOrGet(-20);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int val = Convert.ToInt32(value);
@@ -1901,7 +1901,7 @@ namespace Intermec.DataCollection
 					
 					if(value.Length > 4)     //up to 4 characters in this field
 					{
-						CSymbology.CheckSymbologySetOrGet(-10);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
 					}
 					CSymbology.SetConfigItem("Code128.Code128UserDefSymId" + "=", 
 						value, _scannerPort);
@@ -1946,7 +1946,7 @@ namespace Intermec.DataCollection
 					
 					if(value.Length > 4)     //up to 4 characters in this field
 					{
-						CSymbology.CheckSymbologySetOrGet(-10);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
 					}
 					CSymbology.SetConfigItem("Code128.Ean128UserDefSymId" + "=", 
 						value, _scannerPort);
@@ -1991,7 +1991,7 @@ namespace Intermec.DataCollection
 					
 					if(value.Length > 4)     //up to 4 characters in this field
 					{
-						CSymbology.CheckSymbologySetOrGet(-10);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
 					}
 					CSymbology.SetConfigItem("Code128.Ean128UserDefSymId" + "=", 
 						value, _scannerPort);
@@ -2373,7 +2373,7 @@ namespace Intermec.DataCollection
 					int x = (int)value;
 					if(x > 2 || x < 0)     
 					{
-						CSymbology.CheckSymbologySetOrGet(-20);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int val = Convert.ToInt32(value);
@@ -2437,7 +2437,7 @@ namespace Intermec.DataCollection
 					int x = (int)value;
 					if(x > 2 || x < 0)     
 					{
-						CSymbology.CheckSymbologySetOrGet(-20);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int val = Convert.ToInt32(value);
@@ -2551,7 +2551,7 @@ namespace Intermec.DataCollection
 					int x = (int)value;
 					if(x > 2 || x < 0)     
 					{
-						CSymbology.CheckSymbologySetOrGet(-20);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int val = Convert.ToInt32(value);
@@ -2614,7 +2614,7 @@ namespace Intermec.DataCollection
 					int x = (int)value;
 					if(x > 2 || x < 0)     
 					{
-						CSymbology.CheckSymbologySetOrGet(-20);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int val = Convert.ToInt32(value);
@@ -2664,7 +2664,7 @@ namespace Intermec.DataCollection
 					//check the input
 					if(value > 255 || value < 0)
 					{
-						CSymbology.CheckSymbologySetOrGet(-12);return;
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);return;
 					}
 
 					int val = Convert.ToInt32(value);
@@ -2678,7 +2678,7 @@ namespace Intermec.DataCollection
 					int readBack = Convert.ToInt32(val2);
 					if(readBack != val)
 					{
-						CSymbology.CheckSymbologySetOrGet(-22);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.FAILORNONSUPPORT);
 					}
 				}
 			}
@@ -2722,7 +2722,7 @@ namespace Intermec.DataCollection
 					//check the input
 					if(value > 255 || value < 0)
 					{
-						CSymbology.CheckSymbologySetOrGet(-12);return;
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);return;
 					}
 
 					int val = Convert.ToInt32(value);
@@ -2736,7 +2736,7 @@ namespace Intermec.DataCollection
 					int readBack = Convert.ToInt32(val2);
 					if(readBack != val)
 					{
-						CSymbology.CheckSymbologySetOrGet(-22);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.FAILORNONSUPPORT);
 					}
 				}
 			}
@@ -2781,7 +2781,7 @@ namespace Intermec.DataCollection
 					//check the input
 					if(value > 255 || value < 0)
 					{
-						CSymbology.CheckSymbologySetOrGet(-12);return;
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);return;
 					}
 
 					int val = Convert.ToInt32(value);
@@ -2795,7 +2795,7 @@ namespace Intermec.DataCollection
 					int readBack = Convert.ToInt32(val2);
 					if(readBack != val)
 					{
-						CSymbology.CheckSymbologySetOrGet(-22);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.FAILORNONSUPPORT);
 					}
 				}
 			}
@@ -2856,7 +2856,7 @@ namespace Intermec.DataCollection
 					int x = (int)value;
 					if(x > 2 || x < 0)     
 					{
-						CSymbology.CheckSymbologySetOrGet(-20);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int val = Convert.ToInt32(value);
@@ -2905,7 +2905,7 @@ namespace Intermec.DataCollection
 					
 					if(value.Length > 4)     //up to 4 characters in this field
 					{
-						CSymbology.CheckSymbologySetOrGet(-10);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
 					}
 					CSymbology.SetConfigItem("Interleaved2Of5.UserDefinedSymbologyId" + "=", 
 						value, _scannerPort);

@@ -49,7 +49,7 @@ namespace Intermec.DataCollection
                     int enumValue = (int)value;
                     if (enumValue > 1 || enumValue < 0)
                     {
-                        CSymbology.CheckSymbologySetOrGet(-20);
+                        CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
                     }
                     int tempValue = System.Convert.ToInt32(value);
                     CSymbology.SetConfigItem("Pdf417.IrregularPDF=", tempValue.ToString(), _scannerPort);
@@ -78,7 +78,7 @@ namespace Intermec.DataCollection
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
                     if (value.Length > 4)
                     {
-                        CSymbology.CheckSymbologySetOrGet(-10);
+                        CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     CSymbology.SetConfigItem("Pdf417.UserDefinedSymbologyId=", value, _scannerPort);
                 }
@@ -208,7 +208,7 @@ namespace Intermec.DataCollection
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
                     if (value.Length > 4)
                     {
-                        CSymbology.CheckSymbologySetOrGet(-10);
+                        CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     CSymbology.SetConfigItem("MicroPDF417.UserDefinedSymbologyId=", value, _scannerPort);
                 }
@@ -310,7 +310,7 @@ namespace Intermec.DataCollection
                     int enumValue = (int)value;
                     if (enumValue > 2 || enumValue < 0)
                     {
-                        CSymbology.CheckSymbologySetOrGet(-20);
+                        CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
                     }
                     int tempValue = System.Convert.ToInt32(value);
                     CSymbology.SetConfigItem("Maxicode.SymbologyId=", tempValue.ToString(), _scannerPort);
@@ -339,7 +339,7 @@ namespace Intermec.DataCollection
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
                     if (value.Length > 4)
                     {
-                        CSymbology.CheckSymbologySetOrGet(-10);
+                        CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     CSymbology.SetConfigItem("Maxicode.UserDefinedSymbologyId=", value, _scannerPort);
                 }
@@ -418,7 +418,7 @@ namespace Intermec.DataCollection
                     int enumValue = (int)value;
                     if (enumValue > 2 || enumValue < 0)
                     {
-                        CSymbology.CheckSymbologySetOrGet(-20);
+                        CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
                     }
                     int tempValue = System.Convert.ToInt32(value);
                     CSymbology.SetConfigItem("Datamatrix.SymbologyId=", tempValue.ToString(), _scannerPort);
@@ -446,7 +446,7 @@ namespace Intermec.DataCollection
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
                     if (value.Length > 4)
                     {
-                        CSymbology.CheckSymbologySetOrGet(-10);
+                        CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     CSymbology.SetConfigItem("Datamatrix.UserDefinedSymbologyId=", value, _scannerPort);
                 }
@@ -524,7 +524,7 @@ namespace Intermec.DataCollection
                     int enumValue = (int)value;
                     if (enumValue > 2 || enumValue < 0)
                     {
-                        CSymbology.CheckSymbologySetOrGet(-20);
+                        CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
                     }
                     int tempValue = System.Convert.ToInt32(value);
                     CSymbology.SetConfigItem("QrCode.SymbologyId=", tempValue.ToString(), _scannerPort);
@@ -552,7 +552,7 @@ namespace Intermec.DataCollection
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
                     if (value.Length > 4)
                     {
-                        CSymbology.CheckSymbologySetOrGet(-10);
+                        CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     CSymbology.SetConfigItem("QrCode.UserDefinedSymbologyId=", value, _scannerPort);
                 }
@@ -630,7 +630,7 @@ namespace Intermec.DataCollection
                     int enumValue = (int)value;
                     if (enumValue > 2 || enumValue < 0)
                     {
-                        CSymbology.CheckSymbologySetOrGet(-20);
+                        CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
                     }
                     int tempValue = System.Convert.ToInt32(value);
                     CSymbology.SetConfigItem("Rss14.SymbologyId=", tempValue.ToString(), _scannerPort);
@@ -658,7 +658,7 @@ namespace Intermec.DataCollection
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
                     if (value.Length > 4)
                     {
-                        CSymbology.CheckSymbologySetOrGet(-10);
+                        CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     CSymbology.SetConfigItem("Rss14.UserDefinedSymbologyId=", value, _scannerPort);
                 }
@@ -736,7 +736,7 @@ namespace Intermec.DataCollection
                     int enumValue = (int)value;
                     if (enumValue > 2 || enumValue < 0)
                     {
-                        CSymbology.CheckSymbologySetOrGet(-20);
+                        CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
                     }
                     int tempValue = System.Convert.ToInt32(value);
                     CSymbology.SetConfigItem("Rss14.SymbologyId=", tempValue.ToString(), _scannerPort);
@@ -764,7 +764,7 @@ namespace Intermec.DataCollection
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
                     if (value.Length > 4)
                     {
-                        CSymbology.CheckSymbologySetOrGet(-10);
+                        CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     CSymbology.SetConfigItem("Rss14.UserDefinedSymbologyId=", value, _scannerPort);
                 }
@@ -842,7 +842,7 @@ namespace Intermec.DataCollection
                     int enumValue = (int)value;
                     if (enumValue > 2 || enumValue < 0)
                     {
-                        CSymbology.CheckSymbologySetOrGet(-20);
+                        CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
                     }
                     int tempValue = System.Convert.ToInt32(value);
                     CSymbology.SetConfigItem("RssLimited.SymbologyId=", tempValue.ToString(), _scannerPort);
@@ -870,7 +870,7 @@ namespace Intermec.DataCollection
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
                     if (value.Length > 4)
                     {
-                        CSymbology.CheckSymbologySetOrGet(-10);
+                        CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     CSymbology.SetConfigItem("RssLimited.UserDefinedSymbologyId=", value, _scannerPort);
                 }
@@ -949,7 +949,7 @@ namespace Intermec.DataCollection
                     int enumValue = (int)value;
                     if (enumValue > 2 || enumValue < 0)
                     {
-                        CSymbology.CheckSymbologySetOrGet(-20);
+                        CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
                     }
                     int tempValue = System.Convert.ToInt32(value);
                     CSymbology.SetConfigItem("RssLimited.SymbologyId=", tempValue.ToString(), _scannerPort);
@@ -977,7 +977,7 @@ namespace Intermec.DataCollection
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
                     if (value.Length > 4)
                     {
-                        CSymbology.CheckSymbologySetOrGet(-10);
+                        CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     CSymbology.SetConfigItem("RssLimited.UserDefinedSymbologyId=", value, _scannerPort);
                 }
@@ -1055,7 +1055,7 @@ namespace Intermec.DataCollection
                     int enumValue = (int)value;
                     if (enumValue > 2 || enumValue < 0)
                     {
-                        CSymbology.CheckSymbologySetOrGet(-20);
+                        CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
                     }
                     int tempValue = System.Convert.ToInt32(value);
                     CSymbology.SetConfigItem("RssExpanded.SymbologyId=", tempValue.ToString(), _scannerPort);
@@ -1083,7 +1083,7 @@ namespace Intermec.DataCollection
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
                     if (value.Length > 4)
                     {
-                        CSymbology.CheckSymbologySetOrGet(-10);
+                        CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     CSymbology.SetConfigItem("RssExpanded.UserDefinedSymbologyId=", value, _scannerPort);
                 }
@@ -1161,7 +1161,7 @@ namespace Intermec.DataCollection
                     int enumValue = (int)value;
                     if (enumValue > 2 || enumValue < 0)
                     {
-                        CSymbology.CheckSymbologySetOrGet(-20);
+                        CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
                     }
                     int tempValue = System.Convert.ToInt32(value);
                     CSymbology.SetConfigItem("RssExpanded.SymbologyId=", tempValue.ToString(), _scannerPort);
@@ -1189,7 +1189,7 @@ namespace Intermec.DataCollection
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
                     if (value.Length > 4)
                     {
-                        CSymbology.CheckSymbologySetOrGet(-10);
+                        CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     CSymbology.SetConfigItem("RssExpanded.UserDefinedSymbologyId=", value, _scannerPort);
                 }
@@ -1264,7 +1264,7 @@ namespace Intermec.DataCollection
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
                     if (value.Length > 4)
                     {
-                        CSymbology.CheckSymbologySetOrGet(-10);
+                        CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     CSymbology.SetConfigItem("CodablockA.UserDefinedSymbologyId=", value, _scannerPort);
                 }
@@ -1337,7 +1337,7 @@ namespace Intermec.DataCollection
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
                     if (value.Length > 4)
                     {
-                        CSymbology.CheckSymbologySetOrGet(-10);
+                        CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
                     }
                     CSymbology.SetConfigItem("CodablockF.UserDefinedSymbologyId=", value, _scannerPort);
                 }

@@ -271,7 +271,7 @@ namespace Intermec.DataCollection
                     tmp = (Int32) value;
                     if (tmp > 1 || tmp < 0)
                     {
-                        CSymbology.CheckSymbologySetOrGet( -20 );
+                        CSymbology.CheckSymbologySetOrGet( (int)ITCSCAN_ERROR.COMPLIMITATION );
                     }
 
                     Int32 symbologyValue = Convert.ToInt32( value );
@@ -739,7 +739,7 @@ namespace Intermec.DataCollection
                     tmp = (Int32) value;
                     if (tmp > 2 || tmp < 0)
                     {
-                        CSymbology.CheckSymbologySetOrGet( -20 );
+                        CSymbology.CheckSymbologySetOrGet( (int)ITCSCAN_ERROR.COMPLIMITATION );
                     }
 
                     Int32 symValue = Convert.ToInt32( value );
@@ -764,7 +764,7 @@ namespace Intermec.DataCollection
 
                     if (value.Length > 4)
                     {
-                        CSymbology.CheckSymbologySetOrGet( -10 );
+                        CSymbology.CheckSymbologySetOrGet( (int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY );
                     }
 
                     CSymbology.SetConfigItem( "UPCEAN.UPCAUserDefinedSymId=", value, _scannerPort );
@@ -795,7 +795,7 @@ namespace Intermec.DataCollection
                     tmp = (Int32) value;
                     if (tmp > 2 || tmp < 0)
                     {
-                        CSymbology.CheckSymbologySetOrGet( -20 );
+                        CSymbology.CheckSymbologySetOrGet( (int)ITCSCAN_ERROR.COMPLIMITATION );
                     }
                     
                     Int32 symValue = Convert.ToInt32( value );
@@ -846,7 +846,7 @@ namespace Intermec.DataCollection
                     tmp = (Int32) value;
                     if (tmp > 2 || tmp < 0)
                     {
-                        CSymbology.CheckSymbologySetOrGet( -20 );
+                        CSymbology.CheckSymbologySetOrGet( (int)ITCSCAN_ERROR.COMPLIMITATION );
                     }
                     
                     Int32 symValue = Convert.ToInt32( value );
@@ -898,7 +898,7 @@ namespace Intermec.DataCollection
                     tmp = (Int32) value;
                     if (tmp > 2 || tmp < 0)
                     {
-                        CSymbology.CheckSymbologySetOrGet( -20 );
+                        CSymbology.CheckSymbologySetOrGet( (int)ITCSCAN_ERROR.COMPLIMITATION );
                     }
                     
                     Int32 symValue = Convert.ToInt32( value );
@@ -1110,7 +1110,7 @@ namespace Intermec.DataCollection
                     tmp = (Int32) value;
                     if (tmp > 1 || tmp < 0)
                     {
-                        CSymbology.CheckSymbologySetOrGet( -20 );
+                        CSymbology.CheckSymbologySetOrGet( (int)ITCSCAN_ERROR.COMPLIMITATION );
                     }
 
                     Int32 symbologyValue = Convert.ToInt32( value );
@@ -1189,7 +1189,7 @@ namespace Intermec.DataCollection
                     CSymbology.CheckSymbologyScannerName( _scannerPort );
                     if (value > 100 || value < 0)
                     {
-                        CSymbology.CheckSymbologySetOrGet( -20 );
+                        CSymbology.CheckSymbologySetOrGet( (int)ITCSCAN_ERROR.COMPLIMITATION );
                     }
                     Int32 symbologyValue = Convert.ToInt32( value );
                     CSymbology.SetConfigItem( "UPCEAN.Add_onSecurity=", symbologyValue.ToString(), _scannerPort );
