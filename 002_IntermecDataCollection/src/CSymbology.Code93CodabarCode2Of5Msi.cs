@@ -109,7 +109,7 @@ namespace Intermec.DataCollection
 
 					if ( inValue > 2 ||  inValue < 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int intVal = Convert.ToInt32(value);
@@ -132,7 +132,7 @@ namespace Intermec.DataCollection
 					CSymbology.CheckSymbologyScannerName(_scannerPort);
 					if ( value > 255 || value < 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
 						return;
 					}
 					int intVal = Convert.ToInt32(value);
@@ -155,7 +155,7 @@ namespace Intermec.DataCollection
 					CSymbology.CheckSymbologyScannerName(_scannerPort);
 					if ( value > 255 || value < 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
 						return;
 					}
 					int intVal = Convert.ToInt32(value);
@@ -178,7 +178,7 @@ namespace Intermec.DataCollection
 					CSymbology.CheckSymbologyScannerName(_scannerPort);
 					if ( value > 255 || value < 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
 						return;
 					}
 					int intVal = Convert.ToInt32(value);
@@ -204,7 +204,7 @@ namespace Intermec.DataCollection
 					int inValue = (int)value;
 					if ( inValue > 2 ||  inValue < 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int intVal = Convert.ToInt32(value);
@@ -227,7 +227,7 @@ namespace Intermec.DataCollection
 
 					if ( value.Length > 4)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
 					}
 
 					CSymbology.SetConfigItem("Code93.UserDefinedSymbologyId=", value, _scannerPort);
@@ -349,7 +349,7 @@ namespace Intermec.DataCollection
 
 					if ( inValue > 2 ||  inValue< 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int intVal = Convert.ToInt32(value);
@@ -374,7 +374,7 @@ namespace Intermec.DataCollection
 					int inValue = (int)value;
 					if ( inValue > 4 ||  inValue < 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int intVal = Convert.ToInt32(value);
@@ -457,7 +457,7 @@ namespace Intermec.DataCollection
 
 					if ( inValue > 2 ||  inValue< 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int intVal = Convert.ToInt32(value);
@@ -483,7 +483,7 @@ namespace Intermec.DataCollection
 
 					if ( inValue > 2 ||  inValue < 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int intVal = Convert.ToInt32(value);
@@ -509,7 +509,7 @@ namespace Intermec.DataCollection
 
 					if ( inValue > 2 ||  inValue < 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int intVal = Convert.ToInt32(value);
@@ -535,7 +535,7 @@ namespace Intermec.DataCollection
 
 					if ( inValue > 2 ||  inValue < 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int intVal = Convert.ToInt32(value);
@@ -561,7 +561,7 @@ namespace Intermec.DataCollection
 
 					if ( inValue > 2 ||  inValue < 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int intVal = Convert.ToInt32(value);
@@ -584,7 +584,7 @@ namespace Intermec.DataCollection
 					CSymbology.CheckSymbologyScannerName(_scannerPort);
 					if ( value > 255 || value < 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
 						return;
 					}
 					int intVal = Convert.ToInt32(value);
@@ -607,7 +607,7 @@ namespace Intermec.DataCollection
 					CSymbology.CheckSymbologyScannerName(_scannerPort);
 					if ( value > 255 || value < 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
 						return;
 					}
 					int intVal = Convert.ToInt32(value);
@@ -630,7 +630,7 @@ namespace Intermec.DataCollection
 					CSymbology.CheckSymbologyScannerName(_scannerPort);
 					if ( value > 255 || value < 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
 						return;
 					}
 					int intVal = Convert.ToInt32(value);
@@ -656,7 +656,7 @@ namespace Intermec.DataCollection
 
 					if ( inValue > 2 ||  inValue < 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int intVal = Convert.ToInt32(value);
@@ -679,7 +679,7 @@ namespace Intermec.DataCollection
 
 					if ( value.Length > 4)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
 					}
 
 					CSymbology.SetConfigItem("Codabar.UserDefinedSymbologyId=", value, _scannerPort);
@@ -772,7 +772,7 @@ namespace Intermec.DataCollection
 
 					if ( inValue > 1 ||  inValue < 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int intVal = Convert.ToInt32(value);
@@ -798,7 +798,7 @@ namespace Intermec.DataCollection
 
 					if ( inValue > 1 ||  inValue < 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int intVal = Convert.ToInt32(value);
@@ -843,7 +843,7 @@ namespace Intermec.DataCollection
 
 					if ( inValue > 2 ||  inValue < 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int intVal = Convert.ToInt32(value);
@@ -866,7 +866,7 @@ namespace Intermec.DataCollection
 					CSymbology.CheckSymbologyScannerName(_scannerPort);
 					if ( value > 255 || value < 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
 						return;
 					}
 					int intVal = Convert.ToInt32(value);
@@ -889,7 +889,7 @@ namespace Intermec.DataCollection
 					CSymbology.CheckSymbologyScannerName(_scannerPort);
 					if ( value > 255 || value < 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
 						return;
 					}
 					int intVal = Convert.ToInt32(value);
@@ -913,7 +913,7 @@ namespace Intermec.DataCollection
 					CSymbology.CheckSymbologyScannerName(_scannerPort);
 					if ( value > 255 || value < 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
 						return;
 					}
 					int intVal = Convert.ToInt32(value);
@@ -940,7 +940,7 @@ namespace Intermec.DataCollection
 
 					if ( inValue > 2 ||  inValue < 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int intVal = Convert.ToInt32(value);
@@ -962,7 +962,7 @@ namespace Intermec.DataCollection
 
 					if ( value.Length > 4)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXCHARSFOREXTSYMBOLOGY);
 					}
 
 					CSymbology.SetConfigItem("Code2Of5.UserDefinedSymbologyId=", value, _scannerPort);
@@ -1026,7 +1026,7 @@ namespace Intermec.DataCollection
 
 					if ( inValue > 2 ||  inValue < 1)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int intVal = Convert.ToInt32(value);
@@ -1071,7 +1071,7 @@ namespace Intermec.DataCollection
 
 					if ( inValue > 2 ||  inValue < 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.COMPLIMITATION);
 					}
 
 					int intVal = Convert.ToInt32(value);
@@ -1094,7 +1094,7 @@ namespace Intermec.DataCollection
 					CSymbology.CheckSymbologyScannerName(_scannerPort);
 					if ( value > 255 || value < 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
 						return;
 					}
 					int intVal = Convert.ToInt32(value);
@@ -1105,7 +1105,7 @@ namespace Intermec.DataCollection
 
 					if (actualValue != intVal) 
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.FAILORNONSUPPORT);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.FAILORNONSUPPORT);
 					}
 				}
 			}
@@ -1125,7 +1125,7 @@ namespace Intermec.DataCollection
 					CSymbology.CheckSymbologyScannerName(_scannerPort);
 					if ( value > 255 || value < 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
 						return;
 					}
 					int intVal = Convert.ToInt32(value);
@@ -1136,7 +1136,7 @@ namespace Intermec.DataCollection
 
 					if (actualValue != intVal) 
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.FAILORNONSUPPORT);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.FAILORNONSUPPORT);
 					}
 				}
 			}
@@ -1156,7 +1156,7 @@ namespace Intermec.DataCollection
 					CSymbology.CheckSymbologyScannerName(_scannerPort);
 					if ( value > 255 || value < 0)
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
 						return;
 					}
 					int intVal = Convert.ToInt32(value);
@@ -1167,7 +1167,7 @@ namespace Intermec.DataCollection
 
 					if (actualValue != intVal) 
 					{
-						int getError = CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.FAILORNONSUPPORT);
+						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.FAILORNONSUPPORT);
 					}
 				}
 			}
