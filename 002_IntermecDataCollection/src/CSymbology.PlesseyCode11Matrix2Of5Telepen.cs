@@ -206,12 +206,12 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    int msiLengthMode = 0;
+                    int mode = 0;
                     string response = CSymbology.GetConfigItem("Plessey.LengthMode", _scannerPort);
 
-                    msiLengthMode = Convert.ToInt32(response);
+                    mode = Convert.ToInt32(response);
 
-                    return (ELengthMode)msiLengthMode;
+                    return (ELengthMode)mode;
                 }
                 set
                 {
@@ -236,11 +236,11 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    int msiLength = 0;
+                    int length = 0;
                     string response = CSymbology.GetConfigItem("Plessey.Length1", _scannerPort);
-                    msiLength = Convert.ToInt32(response);
+                    length = Convert.ToInt32(response);
 
-                    return msiLength;
+                    return length;
                 }
                 set
                 {
@@ -265,11 +265,11 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    int msiLength = 0;
+                    int length = 0;
                     string response = CSymbology.GetConfigItem("Plessey.Length2", _scannerPort);
-                    msiLength = Convert.ToInt32(response);
+                    length = Convert.ToInt32(response);
 
-                    return msiLength;
+                    return length;
                 }
                 set
                 {
@@ -292,11 +292,11 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    int msiLength = 0;
+                    int length = 0;
                     string response = CSymbology.GetConfigItem("Plessey.Length3", _scannerPort);
-                    msiLength = Convert.ToInt32(response);
+                    length = Convert.ToInt32(response);
 
-                    return msiLength;
+                    return length;
                 }
                 set
                 {
@@ -463,12 +463,12 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    int msiCheckDigit = 0;
+                    int checkDigit = 0;
                     string response = CSymbology.GetConfigItem("Code11.VerifyCheckDigit", _scannerPort);
 
-                    msiCheckDigit = Convert.ToInt32(response);
+                    checkDigit = Convert.ToInt32(response);
 
-                    return (EVerifyCheckDigit)msiCheckDigit;
+                    return (EVerifyCheckDigit)checkDigit;
                 }
                 set
                 {
@@ -518,12 +518,12 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    int msiLengthMode = 0;
+                    int mode = 0;
                     string response = CSymbology.GetConfigItem("Code11.LengthMode", _scannerPort);
 
-                    msiLengthMode = Convert.ToInt32(response);
+                    mode = Convert.ToInt32(response);
 
-                    return (ELengthMode)msiLengthMode;
+                    return (ELengthMode)mode;
                 }
                 set
                 {
@@ -548,11 +548,11 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    int msiLength = 0;
+                    int length = 0;
                     string response = CSymbology.GetConfigItem("Code11.Length1", _scannerPort);
-                    msiLength = Convert.ToInt32(response);
+                    length = Convert.ToInt32(response);
 
-                    return msiLength;
+                    return length;
                 }
                 set
                 {
@@ -577,11 +577,11 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    int msiLength = 0;
+                    int length = 0;
                     string response = CSymbology.GetConfigItem("Code11.Length2", _scannerPort);
-                    msiLength = Convert.ToInt32(response);
+                    length = Convert.ToInt32(response);
 
-                    return msiLength;
+                    return length;
                 }
                 set
                 {
@@ -605,11 +605,11 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    int msiLength = 0;
+                    int length = 0;
                     string response = CSymbology.GetConfigItem("Code11.Length3", _scannerPort);
-                    msiLength = Convert.ToInt32(response);
+                    length = Convert.ToInt32(response);
 
-                    return msiLength;
+                    return length;
                 }
                 set
                 {
@@ -809,12 +809,12 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    int msiLengthMode = 0;
+                    int mode = 0;
                     string response = CSymbology.GetConfigItem("Matrix2Of5.LengthMode", _scannerPort);
 
-                    msiLengthMode = Convert.ToInt32(response);
+                    mode = Convert.ToInt32(response);
 
-                    return (ELengthMode)msiLengthMode;
+                    return (ELengthMode)mode;
                 }
                 set
                 {
@@ -839,11 +839,11 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    int msiLength = 0;
+                    int length = 0;
                     string response = CSymbology.GetConfigItem("Matrix2Of5.Length1", _scannerPort);
-                    msiLength = Convert.ToInt32(response);
+                    length = Convert.ToInt32(response);
 
-                    return msiLength;
+                    return length;
                 }
                 set
                 {
@@ -868,11 +868,11 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    int msiLength = 0;
+                    int length = 0;
                     string response = CSymbology.GetConfigItem("Matrix2Of5.Length2", _scannerPort);
-                    msiLength = Convert.ToInt32(response);
+                    length = Convert.ToInt32(response);
 
-                    return msiLength;
+                    return length;
                 }
                 set
                 {
@@ -896,11 +896,11 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    int msiLength = 0;
+                    int length = 0;
                     string response = CSymbology.GetConfigItem("Matrix2Of5.Length3", _scannerPort);
-                    msiLength = Convert.ToInt32(response);
+                    length = Convert.ToInt32(response);
 
-                    return msiLength;
+                    return length;
                 }
                 set
                 {
@@ -1078,12 +1078,12 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    int msiLengthMode = 0;
+                    int mode = 0;
                     string response = CSymbology.GetConfigItem("Telepen.LengthMode", _scannerPort);
 
-                    msiLengthMode = Convert.ToInt32(response);
+                    mode = Convert.ToInt32(response);
 
-                    return (ELengthMode)msiLengthMode;
+                    return (ELengthMode)mode;
                 }
                 set
                 {
@@ -1108,11 +1108,11 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    int msiLength = 0;
+                    int length = 0;
                     string response = CSymbology.GetConfigItem("Telepen.Length1", _scannerPort);
-                    msiLength = Convert.ToInt32(response);
+                    length = Convert.ToInt32(response);
 
-                    return msiLength;
+                    return length;
                 }
                 set
                 {
@@ -1137,11 +1137,11 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    int msiLength = 0;
+                    int length = 0;
                     string response = CSymbology.GetConfigItem("Telepen.Length2", _scannerPort);
-                    msiLength = Convert.ToInt32(response);
+                    length = Convert.ToInt32(response);
 
-                    return msiLength;
+                    return length;
                 }
                 set
                 {
@@ -1164,11 +1164,11 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    int msiLength = 0;
+                    int length = 0;
                     string response = CSymbology.GetConfigItem("Telepen.Length3", _scannerPort);
-                    msiLength = Convert.ToInt32(response);
+                    length = Convert.ToInt32(response);
 
-                    return msiLength;
+                    return length;
                 }
                 set
                 {
