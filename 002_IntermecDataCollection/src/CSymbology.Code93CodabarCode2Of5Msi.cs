@@ -217,8 +217,7 @@ namespace Intermec.DataCollection
 				get
 				{
 					CSymbology.CheckSymbologyScannerName(_scannerPort);
-					string val = CSymbology.GetConfigItem("Code93.UserDefinedSymbologyId", _scannerPort);
-					return val;
+					return CSymbology.GetConfigItem("Code93.UserDefinedSymbologyId", _scannerPort);
 				}
 				set
 				{
@@ -669,8 +668,7 @@ namespace Intermec.DataCollection
 				get
 				{
 					CSymbology.CheckSymbologyScannerName(_scannerPort);
-					string val = CSymbology.GetConfigItem("Codabar.UserDefinedSymbologyId", _scannerPort);
-					return val;
+					return CSymbology.GetConfigItem("Codabar.UserDefinedSymbologyId", _scannerPort);
 				}
 				set
 				{
@@ -953,8 +951,7 @@ namespace Intermec.DataCollection
 				get
 				{
 					CSymbology.CheckSymbologyScannerName(_scannerPort);
-					string val = CSymbology.GetConfigItem("Code2Of5.UserDefinedSymbologyId", _scannerPort);
-					return val;
+					return CSymbology.GetConfigItem("Code2Of5.UserDefinedSymbologyId", _scannerPort);
 				}
 				set
 				{

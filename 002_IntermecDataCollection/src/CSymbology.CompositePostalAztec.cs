@@ -65,8 +65,7 @@ namespace Intermec.DataCollection
 				get  
 				{
                     CheckSymbologyScannerName(_scannerPort);
-                    string strUserDefinedSymbologyId = GetConfigItem("UccComposite.UserDefinedSymbologyId", _scannerPort);
-					return (strUserDefinedSymbologyId);
+                    return GetConfigItem("UccComposite.UserDefinedSymbologyId", _scannerPort);
 				}
 
 				set  
@@ -92,8 +91,7 @@ namespace Intermec.DataCollection
                 get
                 {
                     CheckSymbologyScannerName(_scannerPort);
-                    string strUserDefinedSymbologyId = GetConfigItem("UccComposite.UserDefinedSymbologyIdC", _scannerPort);
-                    return (strUserDefinedSymbologyId);
+                    return GetConfigItem("UccComposite.UserDefinedSymbologyIdC", _scannerPort);
                 }
 
                 set
@@ -258,8 +256,7 @@ namespace Intermec.DataCollection
 				get  
 				{
                     CheckSymbologyScannerName(_scannerPort);
-                    string strUserDefinedSymbologyId = GetConfigItem("UccComposite.UserDefinedSymbologyId", _scannerPort);
-					return (strUserDefinedSymbologyId);
+                    return GetConfigItem("UccComposite.UserDefinedSymbologyId", _scannerPort);
 				}
 
 				set  
@@ -286,8 +283,7 @@ namespace Intermec.DataCollection
                 get
                 {
                     CheckSymbologyScannerName(_scannerPort);
-                    string strUserDefinedSymbologyId = GetConfigItem("UccComposite.UserDefinedSymbologyIdC", _scannerPort);
-                    return (strUserDefinedSymbologyId);
+                    return GetConfigItem("UccComposite.UserDefinedSymbologyIdC", _scannerPort);
                 }
 
                 set
@@ -393,8 +389,7 @@ namespace Intermec.DataCollection
 				get  
 				{
                     CheckSymbologyScannerName(_scannerPort);
-                    string strUserDefinedSymbologyId = GetConfigItem("Postnet.UserDefinedSymbologyId", _scannerPort);
-					return (strUserDefinedSymbologyId);
+                    return GetConfigItem("Postnet.UserDefinedSymbologyId", _scannerPort);
 				}
 
 				set  
@@ -498,8 +493,7 @@ namespace Intermec.DataCollection
 				get  
 				{
                     CheckSymbologyScannerName(_scannerPort);
-                    string strUserDefinedSymbologyId = GetConfigItem("Planet.UserDefinedSymbologyId", _scannerPort);
-					return (strUserDefinedSymbologyId);
+                    return GetConfigItem("Planet.UserDefinedSymbologyId", _scannerPort);
 				}
 
 				set  
@@ -599,8 +593,7 @@ namespace Intermec.DataCollection
 				get  
 				{
                     CheckSymbologyScannerName(_scannerPort);
-                    string strUserDefinedSymbologyId = GetConfigItem("Bpo.UserDefinedSymbologyId", _scannerPort);
-					return (strUserDefinedSymbologyId);
+                    return GetConfigItem("Bpo.UserDefinedSymbologyId", _scannerPort);
 				}
 
 				set  
@@ -676,8 +669,7 @@ namespace Intermec.DataCollection
 				get  
 				{
                     CheckSymbologyScannerName(_scannerPort);
-                    string strUserDefinedSymbologyId = GetConfigItem("CanadaPost.UserDefinedSymbologyId", _scannerPort);
-					return (strUserDefinedSymbologyId);
+                    return GetConfigItem("CanadaPost.UserDefinedSymbologyId", _scannerPort);
 				}
 
 				set  
@@ -752,8 +744,7 @@ namespace Intermec.DataCollection
 				get  
 				{
                     CheckSymbologyScannerName(_scannerPort);
-                    string strUserDefinedSymbologyId = GetConfigItem("AustraliaPost.UserDefinedSymbologyId", _scannerPort);
-					return (strUserDefinedSymbologyId);
+                    return GetConfigItem("AustraliaPost.UserDefinedSymbologyId", _scannerPort);
 				}
 
 				set  
@@ -854,8 +845,7 @@ namespace Intermec.DataCollection
 				get  
 				{
                     CheckSymbologyScannerName(_scannerPort);
-                    string strUserDefinedSymbologyId = GetConfigItem("JapanPost.UserDefinedSymbologyId", _scannerPort);
-					return (strUserDefinedSymbologyId);
+                    return GetConfigItem("JapanPost.UserDefinedSymbologyId", _scannerPort);
 				}
 
 				set  
@@ -933,8 +923,7 @@ namespace Intermec.DataCollection
 				get  
 				{
                     CheckSymbologyScannerName(_scannerPort);
-                    string strUserDefinedSymbologyId = GetConfigItem("DutchPost.UserDefinedSymbologyId", _scannerPort);
-					return (strUserDefinedSymbologyId);
+                    return GetConfigItem("DutchPost.UserDefinedSymbologyId", _scannerPort);
 				}
 
 				set  
@@ -1147,8 +1136,7 @@ namespace Intermec.DataCollection
 				get  
 				{
                     CheckSymbologyScannerName(_scannerPort);
-                    string strUserDefinedSymbologyId = GetConfigItem("Aztec.UserDefinedSymbologyId", _scannerPort);
-					return (strUserDefinedSymbologyId);
+                    return GetConfigItem("Aztec.UserDefinedSymbologyId", _scannerPort);
 				}
 
 				set  
@@ -1280,8 +1268,7 @@ namespace Intermec.DataCollection
 				get  
 				{
                     CheckSymbologyScannerName(_scannerPort);
-                    string strUserDefinedSymbologyId = GetConfigItem("Tlc39.UserDefinedSymbologyId", _scannerPort);
-					return (strUserDefinedSymbologyId);
+                    return GetConfigItem("Tlc39.UserDefinedSymbologyId", _scannerPort);
 				}
 
 				set  
@@ -1357,8 +1344,7 @@ namespace Intermec.DataCollection
 				get  
 				{
                     CheckSymbologyScannerName(_scannerPort);
-                    string strUserDefinedSymbologyId = GetConfigItem("SwedenPost.UserDefinedSymbologyId", _scannerPort);
-					return (strUserDefinedSymbologyId);
+                    return GetConfigItem("SwedenPost.UserDefinedSymbologyId", _scannerPort);
 				}
 
 				set  
@@ -1436,8 +1422,7 @@ namespace Intermec.DataCollection
 				get  
 				{
                     CheckSymbologyScannerName(_scannerPort);
-                    string strUserDefinedSymbologyId = GetConfigItem("Infomail.UserDefinedSymbologyId", _scannerPort);
-					return (strUserDefinedSymbologyId);
+                    return GetConfigItem("Infomail.UserDefinedSymbologyId", _scannerPort);
 				}
 
 				set  

@@ -113,8 +113,7 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    string _temp = CSymbology.GetConfigItem("Msi.UserDefinedSymbologyId", _scannerPort);
-                    return _temp;
+                    return CSymbology.GetConfigItem("Msi.UserDefinedSymbologyId", _scannerPort);
                 }
                 set
                 {
@@ -354,8 +353,7 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    string _temp = CSymbology.GetConfigItem("Plessey.UserDefinedSymbologyId", _scannerPort);
-                    return _temp;
+                    return CSymbology.GetConfigItem("Plessey.UserDefinedSymbologyId", _scannerPort);
                 }
                 set
                 {
@@ -667,8 +665,7 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    string _temp = CSymbology.GetConfigItem("Code11.UserDefinedSymbologyId", _scannerPort);
-                    return _temp;
+                    return CSymbology.GetConfigItem("Code11.UserDefinedSymbologyId", _scannerPort);
                 }
                 set
                 {
@@ -971,8 +968,7 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    string _temp = CSymbology.GetConfigItem("Matrix2Of5.UserDefinedSymbologyId", _scannerPort);
-                    return _temp;
+                    return CSymbology.GetConfigItem("Matrix2Of5.UserDefinedSymbologyId", _scannerPort);
                 }
                 set
                 {
@@ -1194,8 +1190,7 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    string _temp = CSymbology.GetConfigItem("Telepen.UserDefinedSymbologyId", _scannerPort);
-                    return _temp;
+                    return CSymbology.GetConfigItem("Telepen.UserDefinedSymbologyId", _scannerPort);
                 }
                 set
                 {

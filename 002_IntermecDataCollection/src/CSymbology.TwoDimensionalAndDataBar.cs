@@ -70,8 +70,7 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    string temp = CSymbology.GetConfigItem("Pdf417.UserDefinedSymbologyId", _scannerPort);
-                    return temp;
+                    return CSymbology.GetConfigItem("Pdf417.UserDefinedSymbologyId", _scannerPort);
                 }
                 set
                 {
@@ -200,8 +199,7 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    string temp = CSymbology.GetConfigItem("MicroPDF417.UserDefinedSymbologyId", _scannerPort);
-                    return temp;
+                    return CSymbology.GetConfigItem("MicroPDF417.UserDefinedSymbologyId", _scannerPort);
                 }
                 set
                 {
@@ -331,8 +329,7 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    string temp = CSymbology.GetConfigItem("Maxicode.UserDefinedSymbologyId", _scannerPort);
-                    return temp;
+                    return CSymbology.GetConfigItem("Maxicode.UserDefinedSymbologyId", _scannerPort);
                 }
                 set
                 {
@@ -438,8 +435,7 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    string temp = CSymbology.GetConfigItem("Datamatrix.UserDefinedSymbologyId", _scannerPort);
-                    return temp;
+                    return CSymbology.GetConfigItem("Datamatrix.UserDefinedSymbologyId", _scannerPort);
                 }
                 set
                 {
@@ -544,8 +540,7 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    string temp = CSymbology.GetConfigItem("QrCode.UserDefinedSymbologyId", _scannerPort);
-                    return temp;
+                    return CSymbology.GetConfigItem("QrCode.UserDefinedSymbologyId", _scannerPort);
                 }
                 set
                 {
@@ -650,8 +645,7 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    string temp = CSymbology.GetConfigItem("Rss14.UserDefinedSymbologyId", _scannerPort);
-                    return temp;
+                    return CSymbology.GetConfigItem("Rss14.UserDefinedSymbologyId", _scannerPort);
                 }
                 set
                 {
@@ -756,8 +750,7 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    string temp = CSymbology.GetConfigItem("Rss14.UserDefinedSymbologyId", _scannerPort);
-                    return temp;
+                    return CSymbology.GetConfigItem("Rss14.UserDefinedSymbologyId", _scannerPort);
                 }
                 set
                 {
@@ -862,8 +855,7 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    string temp = CSymbology.GetConfigItem("RssLimited.UserDefinedSymbologyId", _scannerPort);
-                    return temp;
+                    return CSymbology.GetConfigItem("RssLimited.UserDefinedSymbologyId", _scannerPort);
                 }
                 set
                 {
@@ -969,8 +961,7 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    string temp = CSymbology.GetConfigItem("RssLimited.UserDefinedSymbologyId", _scannerPort);
-                    return temp;
+                    return CSymbology.GetConfigItem("RssLimited.UserDefinedSymbologyId", _scannerPort);
                 }
                 set
                 {
@@ -1075,8 +1066,7 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    string temp = CSymbology.GetConfigItem("RssExpanded.UserDefinedSymbologyId", _scannerPort);
-                    return temp;
+                    return CSymbology.GetConfigItem("RssExpanded.UserDefinedSymbologyId", _scannerPort);
                 }
                 set
                 {
@@ -1181,8 +1171,7 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    string temp = CSymbology.GetConfigItem("RssExpanded.UserDefinedSymbologyId", _scannerPort);
-                    return temp;
+                    return CSymbology.GetConfigItem("RssExpanded.UserDefinedSymbologyId", _scannerPort);
                 }
                 set
                 {
@@ -1256,8 +1245,7 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    string temp = CSymbology.GetConfigItem("CodablockA.UserDefinedSymbologyId", _scannerPort);
-                    return temp;
+                    return CSymbology.GetConfigItem("CodablockA.UserDefinedSymbologyId", _scannerPort);
                 }
                 set
                 {
@@ -1329,8 +1317,7 @@ namespace Intermec.DataCollection
                 get
                 {
                     CSymbology.CheckSymbologyScannerName(_scannerPort);
-                    string temp = CSymbology.GetConfigItem("CodablockF.UserDefinedSymbologyId", _scannerPort);
-                    return temp;
+                    return CSymbology.GetConfigItem("CodablockF.UserDefinedSymbologyId", _scannerPort);
                 }
                 set
                 {

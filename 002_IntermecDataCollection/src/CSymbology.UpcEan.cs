@@ -755,8 +755,7 @@ namespace Intermec.DataCollection
                 get 
                 {
                     CSymbology.CheckSymbologyScannerName( _scannerPort );
-                    String Usr_Sid = CSymbology.GetConfigItem( "UPCEAN.UPCAUserDefinedSymId", _scannerPort );
-                    return Usr_Sid;
+                    return CSymbology.GetConfigItem( "UPCEAN.UPCAUserDefinedSymId", _scannerPort );
                 }
                 set
                 {
@@ -811,8 +810,7 @@ namespace Intermec.DataCollection
                 get 
                 {
                     CSymbology.CheckSymbologyScannerName( _scannerPort );
-                    String Usr_Sid = CSymbology.GetConfigItem( "UPCEAN.UPCEUserDefinedSymId", _scannerPort );
-                    return Usr_Sid;
+                    return CSymbology.GetConfigItem( "UPCEAN.UPCEUserDefinedSymId", _scannerPort );
                 }
                 set
                 {
@@ -862,8 +860,7 @@ namespace Intermec.DataCollection
                 get 
                 {
                     CSymbology.CheckSymbologyScannerName( _scannerPort );
-                    String Usr_Sid = CSymbology.GetConfigItem( "UPCEAN.Ean8UserDefinedSymId", _scannerPort );
-                    return Usr_Sid;
+                    return CSymbology.GetConfigItem( "UPCEAN.Ean8UserDefinedSymId", _scannerPort );
                 }
                 set
                 {
@@ -914,8 +911,7 @@ namespace Intermec.DataCollection
                 get 
                 {
                     CSymbology.CheckSymbologyScannerName( _scannerPort );
-                    String Usr_Sid = CSymbology.GetConfigItem( "UPCEAN.Ean13UserDefinedSymId", _scannerPort );
-                    return Usr_Sid;
+                    return CSymbology.GetConfigItem( "UPCEAN.Ean13UserDefinedSymId", _scannerPort );
                 }
                 set
                 {

@@ -920,8 +920,7 @@ namespace Intermec.DataCollection
 				get
 				{
 					CheckSymbologyScannerName(_scannerPort);
-					string strValue=GetConfigItem("Code39.UserDefinedSymbologyId",_scannerPort);
-					return strValue;
+					return GetConfigItem("Code39.UserDefinedSymbologyId",_scannerPort);
 				}
 				set
 				{
