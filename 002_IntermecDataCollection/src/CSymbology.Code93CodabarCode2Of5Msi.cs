@@ -135,8 +135,7 @@ namespace Intermec.DataCollection
 						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
 						return;
 					}
-					int intVal = Convert.ToInt32(value);
-					CSymbology.SetConfigItem("Code93.Length1=", intVal.ToString(), _scannerPort);
+					CSymbology.SetConfigItem("Code93.Length1=", value.ToString(), _scannerPort);
 				}
 			}
 		
@@ -158,8 +157,7 @@ namespace Intermec.DataCollection
 						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
 						return;
 					}
-					int intVal = Convert.ToInt32(value);
-					CSymbology.SetConfigItem("Code93.Length2=", intVal.ToString(), _scannerPort);
+					CSymbology.SetConfigItem("Code93.Length2=", value.ToString(), _scannerPort);
 				}
 			}
 		
@@ -181,8 +179,7 @@ namespace Intermec.DataCollection
 						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
 						return;
 					}
-					int intVal = Convert.ToInt32(value);
-					CSymbology.SetConfigItem("Code93.Length3=", intVal.ToString(), _scannerPort);
+					CSymbology.SetConfigItem("Code93.Length3=", value.ToString(), _scannerPort);
 				}
 			}
 		
@@ -586,8 +583,7 @@ namespace Intermec.DataCollection
 						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
 						return;
 					}
-					int intVal = Convert.ToInt32(value);
-					CSymbology.SetConfigItem("Codabar.Length1=", intVal.ToString(), _scannerPort);
+					CSymbology.SetConfigItem("Codabar.Length1=", value.ToString(), _scannerPort);
 				}
 			}
 		
@@ -609,8 +605,7 @@ namespace Intermec.DataCollection
 						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
 						return;
 					}
-					int intVal = Convert.ToInt32(value);
-					CSymbology.SetConfigItem("Codabar.Length2=", intVal.ToString(), _scannerPort);
+					CSymbology.SetConfigItem("Codabar.Length2=", value.ToString(), _scannerPort);
 				}
 			}
 		
@@ -632,8 +627,7 @@ namespace Intermec.DataCollection
 						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
 						return;
 					}
-					int intVal = Convert.ToInt32(value);
-					CSymbology.SetConfigItem("Codabar.Length3=", intVal.ToString(), _scannerPort);
+					CSymbology.SetConfigItem("Codabar.Length3=", value.ToString(), _scannerPort);
 				}
 			}
 		
@@ -867,8 +861,7 @@ namespace Intermec.DataCollection
 						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
 						return;
 					}
-					int intVal = Convert.ToInt32(value);
-					CSymbology.SetConfigItem("Code2Of5.Length1=", intVal.ToString(), _scannerPort);
+					CSymbology.SetConfigItem("Code2Of5.Length1=", value.ToString(), _scannerPort);
 				}
 			}
 		
@@ -890,8 +883,7 @@ namespace Intermec.DataCollection
 						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
 						return;
 					}
-					int intVal = Convert.ToInt32(value);
-					CSymbology.SetConfigItem("Code2Of5.Length2=", intVal.ToString(), _scannerPort);
+					CSymbology.SetConfigItem("Code2Of5.Length2=", value.ToString(), _scannerPort);
 				}
 			}
 		
@@ -914,8 +906,7 @@ namespace Intermec.DataCollection
 						CSymbology.CheckSymbologySetOrGet((int)ITCSCAN_ERROR.MAXMINCHECKREQUIREMENT);
 						return;
 					}
-					int intVal = Convert.ToInt32(value);
-					CSymbology.SetConfigItem("Code2Of5.Length3=", intVal.ToString(), _scannerPort);
+					CSymbology.SetConfigItem("Code2Of5.Length3=", value.ToString(), _scannerPort);
 				}
 			}
 		

@@ -1252,8 +1252,7 @@ namespace Intermec.DataCollection
 						CheckSymbologySetOrGet((int)ITCSCAN_ERROR.INVALIDVALUE);
 						return;
 					} 
-					int intValue = Convert.ToInt32(value);
-                    SetConfigItem("Tlc39.ECISecurity=", intValue.ToString(), _scannerPort);
+                    SetConfigItem("Tlc39.ECISecurity=", value.ToString(), _scannerPort);
 				}
 		  }
 

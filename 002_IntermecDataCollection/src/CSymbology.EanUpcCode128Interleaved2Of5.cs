@@ -1687,10 +1687,8 @@ namespace Intermec.DataCollection
 						return;
 					}
 
-					int val = Convert.ToInt32(value);
-
 					CSymbology.SetConfigItem("Code128.Length1" + "=", 
-						val.ToString(), _scannerPort);
+						value.ToString(), _scannerPort);
 				}
 			}
 			
@@ -1738,10 +1736,8 @@ namespace Intermec.DataCollection
 						return;
 					}
 
-					int val = Convert.ToInt32(value);
-
 					CSymbology.SetConfigItem("Code128.Length2" + "=", 
-						val.ToString(), _scannerPort);
+						value.ToString(), _scannerPort);
 				}
 			}
 			
@@ -1790,10 +1786,8 @@ namespace Intermec.DataCollection
 						return;
 					}
 
-					int val = Convert.ToInt32(value);
-
 					CSymbology.SetConfigItem("Code128.Length3" + "=", 
-						val.ToString(), _scannerPort);
+						value.ToString(), _scannerPort);
 				}
 			}
 			

@@ -250,9 +250,8 @@ namespace Intermec.DataCollection
                         CSymbology.CheckSymbologySetOrGet(BARCODE_ERROR.ERROR_SYMBOLOGY_LENGTH_OUTSIDE_RANGE);
                         return;
                     }
-                    int temp = Convert.ToInt32(value);
 
-                    CSymbology.SetConfigItem("Plessey.Length1=", temp.ToString(), _scannerPort);
+                    CSymbology.SetConfigItem("Plessey.Length1=", value.ToString(), _scannerPort);
                 }
             }
             /// <summary>
@@ -278,9 +277,8 @@ namespace Intermec.DataCollection
                         CSymbology.CheckSymbologySetOrGet(BARCODE_ERROR.ERROR_SYMBOLOGY_LENGTH_OUTSIDE_RANGE);
                         return;
                     }
-                    int temp = Convert.ToInt32(value);
 
-                    CSymbology.SetConfigItem("Plessey.Length2=", temp.ToString(), _scannerPort);
+                    CSymbology.SetConfigItem("Plessey.Length2=", value.ToString(), _scannerPort);
                 }
             }
             /// <summary>
@@ -305,9 +303,8 @@ namespace Intermec.DataCollection
                         CSymbology.CheckSymbologySetOrGet(BARCODE_ERROR.ERROR_SYMBOLOGY_LENGTH_OUTSIDE_RANGE);
                         return;
                     }
-                    int temp = Convert.ToInt32(value);
 
-                    CSymbology.SetConfigItem("Plessey.Length3=", temp.ToString(), _scannerPort);
+                    CSymbology.SetConfigItem("Plessey.Length3=", value.ToString(), _scannerPort);
                 }
             }
             /// <summary>
@@ -561,9 +558,8 @@ namespace Intermec.DataCollection
                         CSymbology.CheckSymbologySetOrGet(BARCODE_ERROR.ERROR_SYMBOLOGY_LENGTH_OUTSIDE_RANGE);
                         return;
                     }
-                    int temp = Convert.ToInt32(value);
 
-                    CSymbology.SetConfigItem("Code11.Length1=", temp.ToString(), _scannerPort);
+                    CSymbology.SetConfigItem("Code11.Length1=", value.ToString(), _scannerPort);
                 }
             }
             /// <summary>
@@ -590,9 +586,8 @@ namespace Intermec.DataCollection
                         CSymbology.CheckSymbologySetOrGet(BARCODE_ERROR.ERROR_SYMBOLOGY_LENGTH_OUTSIDE_RANGE);
                         return;
                     }
-                    int temp = Convert.ToInt32(value);
 
-                    CSymbology.SetConfigItem("Code11.Length2=", temp.ToString(), _scannerPort);
+                    CSymbology.SetConfigItem("Code11.Length2=", value.ToString(), _scannerPort);
                 }
             }
             /// <summary>
@@ -617,9 +612,8 @@ namespace Intermec.DataCollection
                         CSymbology.CheckSymbologySetOrGet(BARCODE_ERROR.ERROR_SYMBOLOGY_LENGTH_OUTSIDE_RANGE);
                         return;
                     }
-                    int temp = Convert.ToInt32(value);
 
-                    CSymbology.SetConfigItem("Code11.Length3=", temp.ToString(), _scannerPort);
+                    CSymbology.SetConfigItem("Code11.Length3=", value.ToString(), _scannerPort);
                 }
             }
             /// <summary>
@@ -851,9 +845,8 @@ namespace Intermec.DataCollection
                         CSymbology.CheckSymbologySetOrGet(BARCODE_ERROR.ERROR_SYMBOLOGY_LENGTH_OUTSIDE_RANGE);
                         return;
                     }
-                    int temp = Convert.ToInt32(value);
 
-                    CSymbology.SetConfigItem("Matrix2Of5.Length1=", temp.ToString(), _scannerPort);
+                    CSymbology.SetConfigItem("Matrix2Of5.Length1=", value.ToString(), _scannerPort);
                 }
             }
             /// <summary>
@@ -880,9 +873,8 @@ namespace Intermec.DataCollection
                         CSymbology.CheckSymbologySetOrGet(BARCODE_ERROR.ERROR_SYMBOLOGY_LENGTH_OUTSIDE_RANGE);
                         return;
                     }
-                    int temp = Convert.ToInt32(value);
 
-                    CSymbology.SetConfigItem("Matrix2Of5.Length2=", temp.ToString(), _scannerPort);
+                    CSymbology.SetConfigItem("Matrix2Of5.Length2=", value.ToString(), _scannerPort);
                 }
             }
             /// <summary>
@@ -907,9 +899,8 @@ namespace Intermec.DataCollection
                         CSymbology.CheckSymbologySetOrGet(BARCODE_ERROR.ERROR_SYMBOLOGY_LENGTH_OUTSIDE_RANGE);
                         return;
                     }
-                    int temp = Convert.ToInt32(value);
 
-                    CSymbology.SetConfigItem("Matrix2Of5.Length3=", temp.ToString(), _scannerPort);
+                    CSymbology.SetConfigItem("Matrix2Of5.Length3=", value.ToString(), _scannerPort);
                 }
             }
             /// <summary>
@@ -1119,9 +1110,8 @@ namespace Intermec.DataCollection
                         CSymbology.CheckSymbologySetOrGet(BARCODE_ERROR.ERROR_SYMBOLOGY_LENGTH_OUTSIDE_RANGE);
                         return;
                     }
-                    int temp = Convert.ToInt32(value);
 
-                    CSymbology.SetConfigItem("Telepen.Length1=", temp.ToString(), _scannerPort);
+                    CSymbology.SetConfigItem("Telepen.Length1=", value.ToString(), _scannerPort);
                 }
             }
             /// <summary>
@@ -1147,9 +1137,8 @@ namespace Intermec.DataCollection
                         CSymbology.CheckSymbologySetOrGet(BARCODE_ERROR.ERROR_SYMBOLOGY_LENGTH_OUTSIDE_RANGE);
                         return;
                     }
-                    int temp = Convert.ToInt32(value);
 
-                    CSymbology.SetConfigItem("Telepen.Length2=", temp.ToString(), _scannerPort);
+                    CSymbology.SetConfigItem("Telepen.Length2=", value.ToString(), _scannerPort);
                 }
             }
             /// <summary>
@@ -1174,9 +1163,8 @@ namespace Intermec.DataCollection
                         CSymbology.CheckSymbologySetOrGet(BARCODE_ERROR.ERROR_SYMBOLOGY_LENGTH_OUTSIDE_RANGE);
                         return;
                     }
-                    int temp = Convert.ToInt32(value);
 
-                    CSymbology.SetConfigItem("Telepen.Length3=", temp.ToString(), _scannerPort);
+                    CSymbology.SetConfigItem("Telepen.Length3=", value.ToString(), _scannerPort);
                 }
             }
             /// <summary>

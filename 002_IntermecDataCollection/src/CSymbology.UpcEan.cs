@@ -347,8 +347,7 @@ namespace Intermec.DataCollection
                 set
                 {
                     CSymbology.CheckSymbologyScannerName( _scannerPort );
-                    Int32 symbologyValue = Convert.ToInt32( value );
-                    CSymbology.SetConfigItem( "UPCEAN.Add_onSecurity=", symbologyValue.ToString(), _scannerPort );
+                    CSymbology.SetConfigItem( "UPCEAN.Add_onSecurity=", value.ToString(), _scannerPort );
                 }
             }
             /// <summary>
@@ -1187,8 +1186,7 @@ namespace Intermec.DataCollection
                     {
                         CSymbology.CheckSymbologySetOrGet( (int)ITCSCAN_ERROR.COMPLIMITATION );
                     }
-                    Int32 symbologyValue = Convert.ToInt32( value );
-                    CSymbology.SetConfigItem( "UPCEAN.Add_onSecurity=", symbologyValue.ToString(), _scannerPort );
+                    CSymbology.SetConfigItem( "UPCEAN.Add_onSecurity=", value.ToString(), _scannerPort );
                 }
             }
             /// <summary>

@@ -818,8 +818,7 @@ namespace Intermec.DataCollection
 					}
 					else
 					{
-						int dataItem = Convert.ToInt32(value);
-						SetConfigItem( "Code39.Length1=",dataItem.ToString(), _scannerPort  );
+						SetConfigItem( "Code39.Length1=",value.ToString(), _scannerPort  );
 					}
 				}
 			}
@@ -847,8 +846,7 @@ namespace Intermec.DataCollection
 					}
 					else
 					{
-						int dataItem = Convert.ToInt32(value);
-						SetConfigItem( "Code39.Length2=",dataItem.ToString(), _scannerPort  );
+						SetConfigItem( "Code39.Length2=",value.ToString(), _scannerPort  );
 					}
 				}
 			}
@@ -876,8 +874,7 @@ namespace Intermec.DataCollection
 					}
 					else
 					{
-						int dataItem = Convert.ToInt32(value);
-						SetConfigItem( "Code39.Length3=",dataItem.ToString(), _scannerPort  );
+						SetConfigItem( "Code39.Length3=",value.ToString(), _scannerPort  );
 					}
 				}
 			}
