@@ -53,7 +53,7 @@ namespace Intermec.DataCollection
 			/// If true, the value of IsmnConversionForEan13 configuration item is "1" and ISMN conversion is enabled.  
 			/// If false, the value of IsmnConversionForEan13 configuration item is "0" and ISMN conversion is disabled.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The state of the configuration is invalid.
 			/// </exception>			
 			public bool IsmnConversionForEan13
@@ -102,7 +102,7 @@ namespace Intermec.DataCollection
 			/// If true, the value of IssnConversionForEan13 configuration item is "1" and ISSN conversion is enabled.  
 			/// If false, the value of IssnConversionForEan13 configuration item is "0" and ISSN conversion is disabled.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The state of the configuration is invalid.
 			/// </exception>			
 			public bool IssnConversionForEan13
@@ -150,7 +150,7 @@ namespace Intermec.DataCollection
 			/// If true, the value of GtinCompliant configuration item is "1" and GTIN compliance is enabled.  
 			/// If false, the value of GtinCompliant configuration item is "0" and GTIN compliance is disabled.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The state of the configuration is invalid.
 			/// </exception>			
 			public bool GtinCompliant
@@ -211,7 +211,7 @@ namespace Intermec.DataCollection
 			/// </list></br>UPCASymbologyId configuration item is equal to 
 			/// provided EUPCASymbologyId value.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public EUPCASymbologyId uPCASymbologyId
@@ -264,7 +264,7 @@ namespace Intermec.DataCollection
 			/// Value must be a string.  UPCAUserDefinedSymId configuration item is equal 
 			/// to the specified string.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public string UPCAUserDefinedSymId
@@ -321,7 +321,7 @@ namespace Intermec.DataCollection
 			/// </list></br>UPCESymbologyId configuration item is equal to 
 			/// provided EUPCESymbologyId value.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public EUPCESymbologyId uPCESymbologyId
@@ -373,7 +373,7 @@ namespace Intermec.DataCollection
 			/// Value must be a string.  UPCEUserDefinedSymId configuration item is equal 
 			/// to the specified string.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public string UPCEUserDefinedSymId
@@ -431,7 +431,7 @@ namespace Intermec.DataCollection
 			/// </list></br>Ean8SymbologyId configuration item is equal to 
 			/// provided EEan8SymbologyId value.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public EEan8SymbologyId ean8SymbologyId
@@ -484,7 +484,7 @@ namespace Intermec.DataCollection
 			/// Value must be a string.  Ean8UserDefinedSymId configuration item is equal to 
 			/// the specified string.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public string Ean8UserDefinedSymId
@@ -542,7 +542,7 @@ namespace Intermec.DataCollection
 			/// </list></br>Ean13SymbologyId configuration item is equal to 
 			/// provided EEan13SymbologyId value.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public EEan13SymbologyId ean13SymbologyId
@@ -595,7 +595,7 @@ namespace Intermec.DataCollection
 			/// Value must be a string.  Ean13UserDefinedSymId configuration item is equal to 
 			/// the specified string.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public string Ean13UserDefinedSymId
@@ -774,7 +774,7 @@ namespace Intermec.DataCollection
 			///     Scanner device to target.
 			/// </param> 
 			/// </summary>
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The state of the scanner device is invalid.
 			/// </exception>			
 			public void setScannerPort(string scannerPort)
@@ -798,7 +798,7 @@ namespace Intermec.DataCollection
 			///     Scanner device to target.
 			/// </param> 
 			/// </summary>
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The state of the scanner device is invalid.
 			/// </exception>			
 			public CCODE128(string scannerPort) 
@@ -822,7 +822,7 @@ namespace Intermec.DataCollection
 			/// If true, the value of Enable configuration item is "1" and Code 128 symbology are enabled.  
 			/// If false, the value of Enable configuration item is "0" and Code 128 symbology are disabled.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The state of the configuration is invalid.
 			/// </exception>			
 			public bool Enable
@@ -870,7 +870,7 @@ namespace Intermec.DataCollection
 			/// are enabled.  If false, the value of Ean128 configuration item is "0" and UK/EAN 
 			/// 128 symbologies are disabled.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The state of the configuration is invalid.
 			/// </exception>			
 			public bool Ean128
@@ -920,7 +920,7 @@ namespace Intermec.DataCollection
 			/// are enabled.  If false, the value of Ean128 configuration item is "0" and UCC/EAN-128 
 			/// symbologies are disabled.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The state of the configuration is invalid.
 			/// </exception>			
 			public bool GS1_128
@@ -970,7 +970,7 @@ namespace Intermec.DataCollection
 			/// Identifier is transmitted.  If false, the value of Ean128Identifier configuration 
 			/// item is "0" and the AIM Identifier is not transmitted.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The state of the configuration is invalid.
 			/// </exception>			
 			public bool Ean128Identifier
@@ -1021,7 +1021,7 @@ namespace Intermec.DataCollection
 			/// Identifier is transmitted.  If false, the value of Ean128Identifier configuration 
 			/// item is "0" and the AIM Identifier is not transmitted.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The state of the configuration is invalid.
 			/// </exception>			
 			public bool GS1_128Identifier
@@ -1072,7 +1072,7 @@ namespace Intermec.DataCollection
 			/// are enabled.  If false, the value of Isbt128 configuration item is "0" and decoding 
 			/// ISBT 128 labels are disabled.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The state of the configuration is invalid.
 			/// </exception>			
 			public bool ISBT128
@@ -1160,7 +1160,7 @@ namespace Intermec.DataCollection
 			/// </list></br>IsbtConcat_Trans_ configuration item is equal to 
 			/// provided EISBTConcatTrans value.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public EISBTConcatTrans isbtConcatTrans
@@ -1212,7 +1212,7 @@ namespace Intermec.DataCollection
 			/// of ISBT Code 128 symbologies are enabled.  If false, the value of ConcatenateIsbtCodes 
 			/// configuration item is "0" and concatenation of ISBT Code 128 symbologies are disabled.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The state of the configuration is invalid.
 			/// </exception>			
 			public bool ConcatenateISBTCodes
@@ -1260,7 +1260,7 @@ namespace Intermec.DataCollection
 			/// is enabled.  If false, the value of GTINcompliant configuration item is "0" and 
 			/// GTIN compliance is disabled.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The state of the configuration is invalid.
 			/// </exception>			
 			public bool GTINcompliant
@@ -1338,7 +1338,7 @@ namespace Intermec.DataCollection
 			/// </list></br>CheckDigitVerify configuration item is equal to 
 			/// provided ECheckDigitVerify value.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public ECheckDigitVerify checkDigitVerify
@@ -1422,7 +1422,7 @@ namespace Intermec.DataCollection
 			/// </list></br>ReaderTolerance configuration item is equal to 
 			/// provided EReaderTolerance value.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public EReaderTolerance readerTolerance
@@ -1475,7 +1475,7 @@ namespace Intermec.DataCollection
 			/// the value of Ucc_EANCode128SymId configuration item is "0" and Code ID character 
 			/// inserted at the beginning of a UCC/EAN symbol are disabled.      
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The state of the configuration is invalid.
 			/// </exception>			
 			public bool UCCEANCode128SymId
@@ -1525,7 +1525,7 @@ namespace Intermec.DataCollection
 			/// IsbtSymId configuration item is "0" and Code ID character inserted at the beginning 
 			/// of an ISBT symbol are disabled.   
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The state of the configuration is invalid.
 			/// </exception>			
 			public bool ISBTSymId
@@ -1608,7 +1608,7 @@ namespace Intermec.DataCollection
 			/// </list></br>LengthMode configuration item is equal to 
 			/// provided ELengthMode value.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public ELengthMode lengthMode
@@ -1659,7 +1659,7 @@ namespace Intermec.DataCollection
 			/// Specify a number between zero (0) and 255.  Length1 configuration item is equal to 
 			/// the specified number.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public int length1
@@ -1708,7 +1708,7 @@ namespace Intermec.DataCollection
 			/// Specify a number between zero (0) and 255.  Length2 configuration item is equal to 
 			/// the specified number.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public int length2
@@ -1758,7 +1758,7 @@ namespace Intermec.DataCollection
 			/// Specify a number between zero (0) and 255.  Length3 configuration item is equal to 
 			/// the specified number.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public int length3
@@ -1820,7 +1820,7 @@ namespace Intermec.DataCollection
 			/// </list></br>SymbologyId configuration item is equal to 
 			/// provided ESymbologyId value.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public ESymbologyId symbologyId
@@ -1873,7 +1873,7 @@ namespace Intermec.DataCollection
 			/// Value must be a string.  Code128UserDefSymId configuration item is equal 
 			/// to the specified string.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public string Code128UserDefSymId
@@ -1918,7 +1918,7 @@ namespace Intermec.DataCollection
 			/// Value must be a string.  Ean128UserDefSymId configuration item is equal to 
 			/// the specified string.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public string Ean128UserDefSymId
@@ -1963,7 +1963,7 @@ namespace Intermec.DataCollection
 			/// Value must be a string.  Ean128UserDefSymId configuration item is equal to 
 			/// the specified string.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public string GS1_128UserDefSymId
@@ -2007,7 +2007,7 @@ namespace Intermec.DataCollection
 			/// Value must be a string.  Fnc1Conversion configuration item is equal to 
 			/// the specified string.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public string Fnc1Conversion
@@ -2071,7 +2071,7 @@ namespace Intermec.DataCollection
 			/// <param name="scannerPort">
 			///     Scanner device to target.
 			/// </param> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The state of the scanner device is invalid.
 			/// </exception>			
 			/// <example>
@@ -2206,7 +2206,7 @@ namespace Intermec.DataCollection
 			///     Scanner device to target.
 			/// </param> 
 			/// </summary>
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The state of the scanner device is invalid.
 			/// </exception>			
 			public void setScannerPort(string scannerPort)
@@ -2230,7 +2230,7 @@ namespace Intermec.DataCollection
 			///     Scanner device to target.
 			/// </param> 
 			/// </summary>
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The state of the scanner device is invalid.
 			/// </exception>			
 			public CINTERLEAVED2OF5(string scannerPort) 
@@ -2255,7 +2255,7 @@ namespace Intermec.DataCollection
 			/// symbology is enabled.  If false, the value of Enable configuration item 
 			/// is "0" and Interleaved2Of5 symbology is disabled.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The state of the configuration is invalid.
 			/// </exception>			
 			public bool Enable
@@ -2342,7 +2342,7 @@ namespace Intermec.DataCollection
 			/// </list></br>CaseCode configuration item is equal to provided ECaseCode 
 			/// value.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public ECaseCode caseCode
@@ -2406,7 +2406,7 @@ namespace Intermec.DataCollection
 			/// </list></br>VerifyCheckDigit configuration item is equal to 
 			/// provided EVerifyCheckDigit value.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public EVerifyCheckDigit verifyCheckDigit
@@ -2460,7 +2460,7 @@ namespace Intermec.DataCollection
 			/// the value of TransmitCheckDigit configuration item is "0" and transmission 
 			/// of check digits following barcode data is disabled.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The state of the configuration is invalid.
 			/// </exception>			
 			public bool TransmitCheckDigit
@@ -2520,7 +2520,7 @@ namespace Intermec.DataCollection
 			/// </list></br>ReadingTolerance configuration item is equal to provided 
 			/// EReadingTolerance value.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public EReadingTolerance readingTolerance
@@ -2583,7 +2583,7 @@ namespace Intermec.DataCollection
 			/// </list></br>LengthMode configuration item is equal to provided 
 			/// ELengthMode value.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public ELengthMode lengthMode
@@ -2634,7 +2634,7 @@ namespace Intermec.DataCollection
 			/// value is the length2 value.  Length1 configuration item is equal to the specified 
 			/// number.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public int length1
@@ -2692,7 +2692,7 @@ namespace Intermec.DataCollection
 			/// Specify a number between zero (0) and 255; minimum value must be 2.  Length2 
 			/// configuration item is equal to the specified number.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public int length2
@@ -2751,7 +2751,7 @@ namespace Intermec.DataCollection
 			/// Specify a number between zero (0) and 255; minimum value must be 2.  Length3 
 			/// configuration item is equal to the specified number.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public int length3
@@ -2823,7 +2823,7 @@ namespace Intermec.DataCollection
 			/// </list></br>SymbologyId configuration item is equal to provided 
 			/// ESymbologyId value.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public ESymbologyId symbologyId
@@ -2877,7 +2877,7 @@ namespace Intermec.DataCollection
 			/// Value must be a string.  UserDefinedSymbologyId configuration item is equal 
 			/// to the specified string.
 			/// </value> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The value is out of limit or the state of the configuration is invalid.
 			/// </exception>			
 			public string UserDefinedSymbologyId
@@ -2920,7 +2920,7 @@ namespace Intermec.DataCollection
 			/// <param name="scannerPort">
 			///     Scanner device to target.
 			/// </param> 
-			/// <exception cref='Intermec.DataCollection.DcSymbologyException'> 
+			/// <exception cref='Intermec.DataCollection.SymbologyException'> 
 			///  The state of the scanner device is invalid.
 			/// </exception>			
 			/// <example>
