@@ -835,7 +835,6 @@ namespace Intermec.DataCollection {
 						while (inStr.EndsWith("\\"))
 						{
 							inStrTmp = inStr.Remove(inStr.Length - 1, 1);
-							inStr = inStrTmp;
 							inStr = inStrTmp.Trim();
 						}
 
