@@ -1,5 +1,5 @@
 Imports System.IO
-Imports System.Text
+Imports Microsoft.VisualBasic.FileIO
 
 ''' <summary>
 ''' CSV files: the offline customer/product update files read in, and the sale exports written out.
@@ -17,8 +17,11 @@ Module modCsvFiles
         Dim dtTable As DataTable = dsResults.Tables.Add("Table")
         Dim astrFields() As String
 
-        Using srFile As New StreamReader(strFileName)
-            astrFields = ReadCsvRecord(srFile)
+        Using tfpFile As New TextFieldParser(strFileName)
+            tfpFile.SetDelimiters(",")
+            tfpFile.HasFieldsEnclosedInQuotes = True
+            tfpFile.TrimWhiteSpace = False
+            astrFields = tfpFile.ReadFields()
             If astrFields Is Nothing Then Return dsResults
 
             For i As Integer = 0 To astrFields.Length - 1
@@ -27,7 +30,7 @@ Module modCsvFiles
             If Not blnHasHeader Then AddCsvRow(dtTable, astrFields)
 
             Do
-                astrFields = ReadCsvRecord(srFile)
+                astrFields = tfpFile.ReadFields()
                 If astrFields Is Nothing Then Exit Do
                 AddCsvRow(dtTable, astrFields)
             Loop
@@ -61,38 +64,5 @@ Module modCsvFiles
         Next
         dtTable.Rows.Add(drRow)
     End Sub
-
-    ' Reads the fields of the next record, or Nothing at the end of the file.
-    Private Function ReadCsvRecord(ByVal srFile As StreamReader) As String()
-        Dim lstFields As New List(Of String)
-        Dim sbField As New StringBuilder
-        Dim blnQuoted As Boolean
-        Dim intChar As Integer = srFile.Read()
-
-        If intChar = -1 Then Return Nothing
-
-        Do Until intChar = -1
-            Dim chChar As Char = ChrW(intChar)
-            If blnQuoted Then
-                If chChar = """"c Then
-                    If srFile.Peek() = AscW(""""c) Then srFile.Read() : sbField.Append(chChar) Else blnQuoted = False
-                Else
-                    sbField.Append(chChar)
-                End If
-            ElseIf chChar = """"c Then
-                blnQuoted = True
-            ElseIf chChar = ","c Then
-                lstFields.Add(sbField.ToString()) : sbField.Length = 0
-            ElseIf chChar = ControlChars.Lf Then
-                Exit Do
-            ElseIf chChar <> ControlChars.Cr Then
-                sbField.Append(chChar)
-            End If
-            intChar = srFile.Read()
-        Loop
-
-        lstFields.Add(sbField.ToString())
-        Return lstFields.ToArray()
-    End Function
 
 End Module
